@@ -1,0 +1,655 @@
+Partial Public Class RecepthanteringF
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' This handler does not test Checked, so it also runs when another mode is chosen. The grid is
+    ''' rebuilt by Nolla in either case.
+    ''' </summary>
+    Private Sub ReceptRegRB_CheckedChanged(sender As Object, e As EventArgs) Handles ReceptRegRB.CheckedChanged
+        Recept100B.Visible = True
+        Hamptainnerecept()
+        Nolla()
+        Label13.Visible = False
+        ExtraMangdTB.Visible = False
+        RaderaSatsB.Visible = False
+        RaderaReceptB.Visible = True
+        SparaReceptB.Visible = True
+        SatsViktTB.Visible = False
+        OnskSatsviktL.Visible = False
+        SatsviktL.Visible = False
+        SatsviktLL.Visible = False
+        AnmarkningL.Visible = True
+        AnmarkningLL.Visible = True
+        Label6.Visible = True
+        SatsinfoGB.Visible = True
+        StatusCB.Visible = True
+        BehalVersionCB.Visible = True
+    End Sub
+
+    Private Sub SatsRB_CheckedChanged(sender As Object, e As EventArgs) Handles SatsRB.CheckedChanged
+        If SatsRB.Checked Then
+            Recept100B.Visible = False
+            Nolla()
+            StatusCB.Visible = False
+            Hamptainnerecept()
+            RaderaSatsB.Visible = False
+            RaderaReceptB.Visible = False
+            SparaReceptB.Visible = False
+            SatsViktTB.Visible = True
+            OnskSatsviktL.Visible = True
+            SatsviktL.Visible = True
+            SatsviktLL.Visible = True
+            AnmarkningLL.Visible = False
+            AnmarkningL.Visible = False
+            Spara.Visible = True
+            Label6.Visible = True
+            SatsinfoGB.Visible = True
+            Label13.Visible = True
+            ExtraMangdTB.Visible = True
+            BehalVersionCB.Visible = False
+            Hamtafargkod()
+
+
+        End If
+    End Sub
+
+    Private Sub SatsHisRB_CheckedChanged(sender As Object, e As EventArgs) Handles SatsHisRB.CheckedChanged
+        If SatsHisRB.Checked Then
+            Recept100B.Visible = False
+            Hamptasats()
+            Nolla()
+            RaderaSatsB.Visible = True
+            RaderaReceptB.Visible = False
+            SparaReceptB.Visible = False
+            SatsViktTB.Visible = False
+            OnskSatsviktL.Visible = True
+            SatsviktL.Visible = True
+            SatsviktLL.Visible = True
+            AnmarkningLL.Visible = False
+            AnmarkningL.Visible = False
+            Spara.Visible = True
+            Label6.Visible = True
+            SatsinfoGB.Visible = False
+            Label13.Visible = False
+            ExtraMangdTB.Visible = False
+            StatusCB.Visible = False
+            BehalVersionCB.Visible = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Loads the production rows of one recipe into the grid in Ordning order. Row n of the result
+    ''' goes to grid index n - 1, and the totals, status, version and colour code are refreshed
+    ''' afterwards.
+    ''' </summary>
+    Function Getrecept(ByVal receptnr As String)
+        ' Any failing step, such as a missing column or a grid index past the last row, is skipped
+        ' and the next statement runs.
+        On Error Resume Next
+
+        Dim summa(10) As Double
+        Getrecept = "Yes"
+        Dim rad As Integer
+        Dim MyOleDbConnection As Odbc.OdbcConnection
+        Dim selstring As String
+
+        Dim sourcer As String = "DSN=" & odbcsourcer & "; Database=" & receptdatabas & ";" & "Uid=v2000;" & "Pwd=" & odbclosen
+        MyOleDbConnection = New Odbc.OdbcConnection(sourcer)
+        MyOleDbConnection.Open()
+
+        selstring = "SELECT * FROM recept "
+        selstring = selstring & "Where receptnr = ?"
+        selstring = selstring & " AND recepttyp = 'Produktion' "
+        selstring = selstring & " order by ordning "
+
+
+        Dim MyOleDbCommand = New Odbc.OdbcCommand(selstring, MyOleDbConnection)
+        MyOleDbCommand.Parameters.AddWithValue("?", If(receptnr, ""))
+
+        Dim MyOleDbDataReader As Odbc.OdbcDataReader = MyOleDbCommand.ExecuteReader(CommandBehavior.CloseConnection)
+        ' rad is 1-based, while grid indexes are rad - 1.
+        rad = 1
+
+        Do While MyOleDbDataReader.Read()
+
+            Rreceptnr = nullhantering(MyOleDbDataReader("Receptnr"), "S")
+            Rreceptnamn = nullhantering(MyOleDbDataReader("Receptnamn"), "S")
+            Rprodnr = nullhantering(MyOleDbDataReader("Prodnr"), "S")
+            pprodnr = Rprodnr
+            hamptaprodukt("LikaNr")
+            Rprodnamn = pprodnamn
+            pantal = getproduktsaldo(Rprodnr)
+            Rvikt = nullhantering(MyOleDbDataReader("Vikt"), "T")
+            Rstvikt1 = nullhantering(MyOleDbDataReader("stvikt1"), "T")
+            Rextratext = nullhantering(MyOleDbDataReader("Extratext"), "S")
+            Rversion = nullhantering(MyOleDbDataReader("Version"), "S")
+            Rlagertyp = nullhantering(MyOleDbDataReader("Lagertyp"), "S")
+            Rfargkod = nullhantering(MyOleDbDataReader("Fargkod"), "S")
+            Rstatus = nullhantering(MyOleDbDataReader("Status"), "S")
+
+            ' aktivsparr is set to "ID" on the first inactive row, so the warning shows only once
+            ' per load until Nolla clears it.
+            If EndastAktivCB.Checked = True Then
+                If Rstatus <> "Aktiv" And aktivsparr <> "ID" Then
+                    Dim trepil As String
+                    trepil = "Recepten är EJ AKTIV"
+                    Dim meddtext As String = trepil
+                    Dim meddrubrik As String = "OBSERVERA !"
+                    Dim meddbut As MessageBoxButtons = MessageBoxButtons.OKCancel
+                    Dim meddansw As DialogResult
+
+                    aktivsparr = "ID"
+                    meddansw = MessageBox.Show(meddtext, meddrubrik, meddbut)
+
+                    ' In recipe registration the load continues so an inactive recipe can still be
+                    ' edited. In other modes it stops, leaving only the rows read so far in the
+                    ' grid.
+                    If ReceptRegRB.Checked = True Then
+
+                    Else
+                        Exit Function
+                    End If
+                End If
+            End If
+
+            RSIkod = nullhantering(MyOleDbDataReader("SIKod"), "S")
+
+            DataGridView1.Item(1, rad - 1).Value = Rprodnr
+            DataGridView1.Item(2, rad - 1).Value = Rprodnamn
+            DataGridView1.Item(3, rad - 1).Value = Rextratext
+            DataGridView1.Item(4, rad - 1).Value = Rvikt
+            DataGridView1.Item(8, rad - 1).Value = pantal
+
+
+            ' Flags the row "OBS" when the stock read from getproduktsaldo is at or below
+            ' pbestpunkt.
+            If pantal - pbestpunkt <= 0 Then
+                DataGridView1.Item(0, rad - 1).Value = "OBS"
+            Else
+                DataGridView1.Item(0, rad - 1).Value = ""
+            End If
+
+            rad = rad + 1
+
+        Loop
+
+        ' rad ends one past the last row written, so rr is the index of the last filled row. For
+        ' example, three rows read gives rad = 4 and rr = 2. An empty result gives rr = -1.
+        rr = rad - 2
+        rmaxl.Text = rr
+        DataGridView1.CurrentCell = DataGridView1.Item(1, 0)
+        rrl.Text = r
+        SummeringRecept()
+        MyOleDbConnection.Close()
+        ' Status, version and colour code come from the last row read. These are stored the same
+        ' on every row of a recipe by Saverecept.
+        StatusCB.Text = Rstatus
+
+        RVersionL.Text = Rversion
+        FargkodCB.Text = Rfargkod
+
+        Exit Function
+    End Function
+
+    ''' <summary>
+    ''' Totals grid indexes 0 to 18: column 4 for the recipe weight and column 5 plus the extra
+    ''' amount for the batch weight. Values show with three decimals, for example 12.5 as "12.500".
+    ''' </summary>
+    Private Sub SummeringRecept()
+        Dim Summavikt As Double
+        Dim SummVikt1 As Double
+        Dim i As Integer
+        Summavikt = 0
+        SummVikt1 = 0
+        i = 0
+        Do Until i = 19
+            Summavikt = Summavikt + DataGridView1.Rows(i).Cells(4).Value
+            SummVikt1 = SummVikt1 + DataGridView1.Rows(i).Cells(5).Value
+            i = i + 1
+        Loop
+        ReceptViktTB.Text = Format(Summavikt, "####.000")
+        SatsviktLL.Text = Format(SummVikt1 + nullhantering(ExtraMangdTB.Text, "T"), "####.000")
+
+    End Sub
+
+
+    ''' <summary>
+    ''' Replaces the whole recipe: every Produktion row for the code in RKodTB is deleted, then each
+    ''' non-empty grid row from index 0 to 17 is inserted again.
+    ''' </summary>
+    Function Saverecept(recnr As String)
+        Saverecept = "Yes"
+        Dim MyOleDbConnection As Odbc.OdbcConnection
+        Dim strsql As String
+        Dim sourcer As String = "DSN=" + odbcsourcer + "; Database=" + receptdatabas + " ;" + "Uid=v2000;" + "Pwd=" + odbclosen
+        MyOleDbConnection = New Odbc.OdbcConnection(sourcer)
+        MyOleDbConnection.Open()
+
+        strsql = "DELETE FROM Recept "
+        strsql = strsql + " Where receptnr = ? "
+        strsql = strsql + " AND recepttyp = 'Produktion' "
+        Dim MyOleDbCommand As Odbc.OdbcCommand = New Odbc.OdbcCommand(strsql, MyOleDbConnection)
+        MyOleDbCommand.Parameters.AddWithValue("?", nullhantering(RKodTB.Text, "S"))
+        Dim rowsaffected As Integer
+        rowsaffected = MyOleDbCommand.ExecuteNonQuery()
+
+        Dim wherecolumns As String
+        Dim wherevalues As String
+        Dim parametervarden As List(Of Object)
+        Dim i As Integer
+        i = 0
+
+        Do Until i = 18
+            Rprodnr = nullhantering(DataGridView1.Rows(i).Cells(1).Value, "S")
+            Rprodnamn = DataGridView1.Rows(i).Cells(2).Value
+            Rextratext = DataGridView1.Rows(i).Cells(3).Value
+            Rvikt = DataGridView1.Rows(i).Cells(4).Value
+            Rstvikt1 = DataGridView1.Rows(i).Cells(4).Value
+            Rlagertyp = DataGridView1.Rows(i).Cells(5).Value
+            Rversion = DataGridView1.Rows(i).Cells(6).Value
+            RSIkod = DataGridView1.Rows(i).Cells(6).Value
+            Rstatus = DataGridView1.Rows(i).Cells(6).Value
+
+            ' A row with no product number, name or extra text is not saved.
+            If Len(Rprodnr) < 1 And Len(Rprodnamn) < 1 And Len(Rextratext) < 1 Then
+            Else
+                wherecolumns = ""
+                wherevalues = ""
+                parametervarden = New List(Of Object)
+
+                strsql = "INSERT INTO Recept "
+
+                wherecolumns = wherecolumns & "MyTimeStamp,"
+                wherevalues = wherevalues & "?,"
+                parametervarden.Add(gettimestamp())
+
+                wherecolumns = wherecolumns & "Receptnr,"
+                wherevalues = wherevalues & "?,"
+                parametervarden.Add(nullhantering(RKodTB.Text, "S"))
+                wherecolumns = wherecolumns & "Ordning,"
+                wherevalues = wherevalues & "?,"
+                ' Ordning stores the grid index, which is the order Getrecept reads the rows back
+                ' in.
+                parametervarden.Add(nullhantering(i, "T"))
+
+                wherecolumns = wherecolumns & "Version,"
+                ' When the version is kept, a shown version shorter than 9 characters is replaced
+                ' by today. Otherwise every saved row gets today as its version.
+                If BehalVersionCB.Checked Then
+                    ' Ändra version
+                    If Len(RVersionL.Text) < 9 Then
+                        RVersionL.Text = today
+                    End If
+                    wherevalues = wherevalues & "?,"
+                    parametervarden.Add(RVersionL.Text)
+                Else
+                    wherevalues = wherevalues & "?,"
+                    parametervarden.Add(today)
+                End If
+
+                wherecolumns = wherecolumns & "Receptnamn,"
+                wherevalues = wherevalues & "?,"
+                parametervarden.Add(nullhantering(Rreceptnamn, "S"))
+                wherecolumns = wherecolumns & "Prodnr,"
+                wherevalues = wherevalues & "?,"
+                parametervarden.Add(nullhantering(Rprodnr, "S"))
+
+                wherecolumns = wherecolumns & "Prodnamn,"
+                wherevalues = wherevalues & "?,"
+                parametervarden.Add(nullhantering(Rprodnamn, "S"))
+
+                wherecolumns = wherecolumns & "Vikt,"
+                wherevalues = wherevalues & "?,"
+                parametervarden.Add(CDbl(nullhantering(Rvikt, "T")))
+
+                wherecolumns = wherecolumns & "Extratext,"
+                wherevalues = wherevalues & "?,"
+                parametervarden.Add(nullhantering(Rextratext, "S"))
+
+
+                wherecolumns = wherecolumns & "StVikt1,"
+                wherevalues = wherevalues & "?,"
+                parametervarden.Add(CDbl(nullhantering(Rstvikt1, "T")))
+
+                wherecolumns = wherecolumns & "LagerTyp,"
+                wherevalues = wherevalues & "?,"
+                parametervarden.Add(nullhantering(Rlagertyp, "S"))
+
+                wherecolumns = wherecolumns & "Fargkod,"
+                wherevalues = wherevalues & "?,"
+                parametervarden.Add(nullhantering(FargkodCB.Text, "S"))
+
+                ' Recepttyp is written as a literal and adds no parameter. The placeholders and
+                ' parametervarden must stay in the same order and count as the column list.
+                wherecolumns = wherecolumns & "Recepttyp,"
+                wherevalues = wherevalues & "'Produktion',"
+
+
+                wherecolumns = wherecolumns & "Status,"
+                wherevalues = wherevalues & "?,"
+                parametervarden.Add(StatusCB.Text)
+
+                wherecolumns = wherecolumns & "SiKod"
+                wherevalues = wherevalues & "? "
+                parametervarden.Add(nullhantering(RSIkod, "S"))
+
+                strsql = strsql & "(" & wherecolumns & ") VALUES (" & wherevalues & ");"
+
+                Dim MyOleDbCommand1 As Odbc.OdbcCommand = New Odbc.OdbcCommand(strsql, MyOleDbConnection)
+                For Each parametervarde As Object In parametervarden
+                    ' Nothing values are sent as an empty string.
+                    MyOleDbCommand1.Parameters.AddWithValue("?", If(parametervarde, ""))
+                Next
+                Dim rowsaffected1 As Integer
+                rowsaffected1 = MyOleDbCommand1.ExecuteNonQuery()
+
+
+            End If
+            i = i + 1
+        Loop
+
+        MyOleDbConnection.Close()
+    End Function
+
+    Private Sub AvslutaK_Click(sender As Object, e As EventArgs) Handles AvslutaK.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Scales the recipe weights in column 4 into batch weights in column 5. The factor is (wanted
+    ''' batch weight - extra amount) / recipe total. For example, a total of 50, a wanted weight of
+    ''' 210 and an extra of 10 give a factor of 4, so a 5 kg row becomes 20. The extra is added back
+    ''' onto the total by SummeringRecept.
+    ''' </summary>
+    Private Sub OmrakningFromRecept()
+        Dim totalsatsvikt As Double
+        Dim extraomr As Double
+        Dim totreceptvikt As Double
+
+
+        Dim i As Integer
+
+        extraomr = 0
+        totalsatsvikt = nullhantering(SatsViktTB.Text, "T")
+        extraomr = nullhantering(ExtraMangdTB.Text, "T")
+        ' A zero or negative extra amount is not subtracted.
+        If extraomr > 0 Then
+            totalsatsvikt = totalsatsvikt - extraomr
+        End If
+        totreceptvikt = nullhantering(ReceptViktTB.Text, "T")
+
+        i = 0
+        Do Until i = 19
+
+            ' Rows whose scaled weight is zero keep their current column 5 value.
+            If DataGridView1.Rows(i).Cells(4).Value * (totalsatsvikt / totreceptvikt) <> 0 Then
+                DataGridView1.Rows(i).Cells(5).Value = DataGridView1.Rows(i).Cells(4).Value * (totalsatsvikt / totreceptvikt)
+            End If
+            i = i + 1
+        Loop
+        SummeringRecept()
+        SatsViktTB.Text = ""
+
+    End Sub
+
+    ''' <summary>
+    ''' Return recalculates the batch. The packaging count is filled only while embalagraknare is
+    ''' zero.
+    ''' </summary>
+    Private Sub SatsViktTB_KeyUp(sender As Object, e As KeyEventArgs) Handles SatsViktTB.KeyUp
+
+        If e.KeyCode = Keys.Return Then
+            OmrakningFromRecept()
+            If nullhantering(Embvikt1tb.Text, "T") > 0 And embalagraknare = 0 Then
+                EmbAntal1TB.Text = nullhantering(SatsViktTB.Text, "T") / nullhantering(Embvikt1tb.Text, "T")
+            End If
+            SatsViktTB.Text = ""
+        End If
+    End Sub
+
+    Private Sub DataGridView1_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellEnter
+        ' rr keeps the highest row index reached. It is shown with the current row and column for
+        ' the user.
+        r = DataGridView1.CurrentRow.Index
+        c = DataGridView1.CurrentCell.ColumnIndex
+        If r > rr Then
+            rr = r
+        End If
+
+        rmaxl.Text = rr
+        rrl.Text = r
+        ColL.Text = c
+
+        ' Only the first rows of the grid are used by the sums and the save, so entering a row
+        ' past index 19 gives a warning.
+        If r > 19 Then
+            MsgBox("För många rader", MsgBoxStyle.OkOnly, "OBS")
+
+        End If
+    End Sub
+
+    Private Sub DataGridView1_KeyUp(sender As Object, e As KeyEventArgs) Handles DataGridView1.KeyUp
+
+        ' In the Return branch, the grid has already moved the current cell one row down, so the
+        ' row just edited is r - 1.
+        r = DataGridView1.CurrentRow.Index
+        c = DataGridView1.CurrentCell.ColumnIndex
+        If r > rr Then
+            rr = r
+        End If
+        If e.KeyCode = Keys.Return Then
+            ' Column 6 holds a wanted weight for a single row. Column 1 holds a product number
+            ' whose name is looked up. Column 4 in recipe registration only re-totals the recipe.
+            If c = 6 Then
+                OmrakningSpecial()
+            ElseIf c = 1 Then
+                pprodnr = DataGridView1.Rows(r - 1).Cells(1).Value
+                hamptaprodukt("LikaNr")
+                DataGridView1.Rows(r - 1).Cells(2).Value = pprodnamn
+
+
+            ElseIf c = 4 And ReceptRegRB.Checked = True Then
+                SummeringRecept()
+            End If
+            If r > 19 Then
+                DataGridView1.CurrentCell = DataGridView1.Item(1, 19)
+
+            End If
+        End If
+    End Sub
+    ''' <summary>
+    ''' Scales the whole batch from one row. The factor is the wanted weight typed in column 6
+    ''' divided by that row's recipe weight. For example, a row of 4 with 10 typed gives 2.5, so a
+    ''' row of 8 becomes 20 in column 5. The typed column 6 value is cleared on every row that gets
+    ''' a weight.
+    ''' </summary>
+    Private Sub OmrakningSpecial()
+        Dim totreceptvikt As Double
+
+        Dim aviktrad As Double
+        Dim myc0 As Double
+        Dim i As Integer
+        Dim ny_radvikt As Double
+
+        totreceptvikt = ReceptViktTB.Text
+
+        aviktrad = nullhantering(DataGridView1.Rows(r - 1).Cells(6).Value, "T")
+
+        myc0 = nullhantering(DataGridView1.Rows(r - 1).Cells(4).Value, "T")
+        ny_radvikt = 0
+        On Error Resume Next
+        i = 0
+        Do Until i = 19
+            ny_radvikt = DataGridView1.Rows(i).Cells(4).Value * (aviktrad / myc0)
+            If ny_radvikt <> 0 Then
+                DataGridView1.Rows(i).Cells(5).Value = ny_radvikt
+                DataGridView1.Rows(i).Cells(6).Value = ""
+            End If
+            i = i + 1
+        Loop
+        OnskSatsviktL.Text = ""
+        SummeringRecept()
+    End Sub
+
+
+    ''' <summary>
+    ''' Resets the form for the selected mode. Makegrid builds the recipe or the batch layout
+    ''' depending on ReceptRegRB. Clearing aktivsparr lets the inactive-recipe warning show again on
+    ''' the next load.
+    ''' </summary>
+    Public Sub Nolla()
+
+        If ReceptRegRB.Checked = True Then
+            Makegrid("Recept")
+        Else
+            Makegrid("Sats")
+        End If
+
+        aktivsparr = ""
+
+        BehalVersionCB.Checked = False
+
+        AnmarkningL.Text = ""
+
+        embalagraknare = 0
+
+        ExtraMangdTB.Text = 0
+
+        StatusCB.Text = "Aktiv"
+
+        FargkodCB.Text = ""
+        ReceptnamnTB.Text = ""
+
+        RVersionL.Text = ""
+
+        ReceptViktTB.Text = ""
+        SatsViktTB.Text = "0"
+        SatsviktLL.Text = ""
+
+        ' Shows the next batch number. The "Kolla" argument is passed here so the number can be
+        ' displayed on a fresh form.
+        NastasatsnrL.Text = getnummer("Kolla", "Nästa satsnr")
+        Emb1CB.Items.Clear()
+        Emb1CB.Text = "Välj förpackning"
+        Emb2CB.Items.Clear()
+        Emb2CB.Text = "Välj förpackning"
+        EmbAntal1TB.Text = ""
+        EmbAntal2TB.Text = ""
+
+        TextBox1.Text = ""
+        Embtext1TB.Text = ""
+        Embtext2TB.Text = ""
+
+        EmbAntal1TB.Text = ""
+        EmbAntal2TB.Text = ""
+
+        Embtol1TB.Text = ""
+        Embtol2TB.Text = ""
+
+        Embvikt1tb.Text = ""
+        Embvikt2tb.Text = ""
+
+        Emblabels1TB.Text = ""
+        Emblabels2TB.Text = ""
+
+
+        EMB1SumL.Text = ""
+        EMB2SumL.Text = ""
+        EMBTotL.Text = ""
+
+
+        Rreceptnr = ""
+        LagerUppCB.Checked = True
+
+    End Sub
+
+    Private Sub SparaReceptB_Click(sender As Object, e As EventArgs) Handles SparaReceptB.Click
+
+        Rreceptnr = RKodTB.Text
+        Dim t As String
+        ' An existing recipe is replaced only after the user confirms, since Saverecept deletes
+        ' its rows first.
+        t = Kollaomreceptfinns(Rreceptnr)
+        If t = "Ja" Then
+
+            Dim trepil As String
+            trepil = "Vill du verkligen ersätta befintlig recept    " & Rreceptnr & " ?"
+            Dim meddtext As String = trepil
+            Dim meddrubrik As String = "Recept kontroll"
+            Dim meddbut As MessageBoxButtons = MessageBoxButtons.YesNo
+            Dim meddansw As DialogResult
+
+            meddansw = MessageBox.Show(meddtext, meddrubrik, meddbut)
+            If meddansw = DialogResult.No Then
+                Exit Sub
+            End If
+
+
+        End If
+
+        Saverecept(Rreceptnr)
+        Sparanmarkning(Rreceptnr)
+        ' The recipe list is reloaded so a new code appears, and then the form is cleared for the
+        ' next entry.
+        Hamptainnerecept()
+        Nolla()
+
+
+        RKodTB.Text = ""
+    End Sub
+
+    Private Sub ReceptnamnTB_TextChanged(sender As Object, e As EventArgs) Handles ReceptnamnTB.TextChanged
+        ' Saverecept writes Rreceptnamn, so it follows the text box as the user types.
+        Rreceptnamn = ReceptnamnTB.Text
+    End Sub
+
+
+    ''' <summary>
+    ''' Rewrites column 4 so the recipe totals 100 while keeping each row's share. For example, with
+    ''' a total of 250, a row of 50 becomes 20.
+    ''' </summary>
+    Private Sub OmrakningTill100()
+        Dim totalsatsvikt As Double
+        Dim totreceptvikt As Double
+        Dim i As Integer
+
+        totalsatsvikt = 100
+        totreceptvikt = ReceptViktTB.Text
+        i = 0
+        Do Until i = 19
+
+            If DataGridView1.Rows(i).Cells(4).Value * (totalsatsvikt / totreceptvikt) <> 0 Then
+                DataGridView1.Rows(i).Cells(4).Value = DataGridView1.Rows(i).Cells(4).Value * (totalsatsvikt / totreceptvikt)
+            End If
+            i = i + 1
+        Loop
+        SummeringRecept()
+
+    End Sub
+
+    Private Sub Recept100B_Click(sender As Object, e As EventArgs) Handles Recept100B.Click
+
+
+        OmrakningTill100()
+
+    End Sub
+
+    Private Sub ReceptutskriftToolStripMenuItem_Click(sender As Object, e As EventArgs)
+        utsktyp = "Recept"
+        PrintPreviewDialog1.Document = PrintDocument1
+        PrintPreviewDialog1.ShowDialog()
+
+    End Sub
+
+    Private Sub PrintDocument1_EndPrint(sender As Object, e As Printing.PrintEventArgs) Handles PrintDocument1.EndPrint
+        ' Only a real print marks the output "Final" and closes the preview. Rendering for the
+        ' preview marks it "Temp".
+        If e.PrintAction = Printing.PrintAction.PrintToPrinter Then
+            utskriftstatus = "Final"
+            PrintPreviewDialog1.Close()
+        Else
+            utskriftstatus = "Temp"
+        End If
+    End Sub
+
+End Class

@@ -1,0 +1,579 @@
+Partial Public Class RecepthanteringF
+    Inherits System.Windows.Forms.Form
+
+    Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
+        Dim printFont As New Font("Arial", 12, FontStyle.Regular)
+        Dim toppos As Integer
+        Dim p1, p2 As Point
+        Dim bounds As Rectangle = e.MarginBounds
+        Dim top As Single = bounds.Top
+        Dim strFormat As New StringFormat()
+        toppos = 8
+
+        e.Graphics.DrawString("EXEMPELFABRIKEN", LargeFontB, BlackFont, 40, toppos)
+
+        If utsktyp = "Batch" Then
+            ' When a historic batch is chosen, the combo text is the whole item built in
+            ' Hamptasats ("nr - name - date"), so all of it is printed after "Batch nr:".
+            If SatsHisRB.Checked = True Then
+                e.Graphics.DrawString("Batch nr: " & ReceptkodCB.Text, LargeFontB, BlackFont, 580, toppos)
+                toppos = toppos + 20
+            Else
+                e.Graphics.DrawString("Batch nr: " & NastasatsnrL.Text, LargeFontB, BlackFont, 580, toppos)
+                toppos = toppos + 20
+            End If
+
+        Else
+            e.Graphics.DrawString("Receptutskrift:", LargeFontB, BlackFont, 580, toppos)
+            toppos = toppos + 20
+        End If
+
+
+
+            e.Graphics.DrawString("Datum: " & MDlib.today, SmallFontR, BlackFont, 580, toppos)
+
+        toppos = 60
+        e.Graphics.DrawString("Recept ", LargeFontB, BlackFont, 40, toppos)
+        e.Graphics.DrawString(MDlib.Rreceptnamn, LargeFontB, BlackFont, 260, toppos)
+
+        toppos = 126
+        e.Graphics.DrawString("Datum ", OrdFontB, BlackFont, 44, toppos)
+        e.Graphics.DrawString("Kärl", OrdFontB, BlackFont, 252, toppos)
+        e.Graphics.DrawString("Version:" & RVersionL.Text, OrdFontB, BlackFont, 610, toppos)
+
+        toppos = 156
+        e.Graphics.DrawString("Uppv. ", OrdFontB, BlackFont, 48, toppos)
+        e.Graphics.DrawString("Sats", OrdFontB, BlackFont, 122, toppos)
+        e.Graphics.DrawString("Vikt", OrdFontB, BlackFont, 198, toppos)
+        e.Graphics.DrawString("Vara", OrdFontB, BlackFont, 252, toppos)
+
+        e.Graphics.DrawString("Satsvikt: ", OrdFontB, BlackFont, 42, 788)
+
+
+        ' A recipe sheet prints the recipe's total weight and a batch sheet prints the batch
+        ' weight. The same choice is made per row below (column 4 versus column 5).
+        If utsktyp = "Recept" Then
+            e.Graphics.DrawString(MDlib.rightpad(ReceptViktTB.Text), SmallFontB, BlackFont, 160, 788)
+        Else
+            e.Graphics.DrawString(MDlib.rightpad(SatsviktLL.Text), SmallFontB, BlackFont, 160, 788)
+        End If
+
+
+
+        e.Graphics.DrawString("Granskat av: ", OrdFontB, BlackFont, 300, 1000)
+        e.Graphics.DrawString("Receptkod: " & RKodTB.Text, OrdFontB, BlackFont, 300, 1030)
+
+        toppos = 120
+        For l = 1 To 32
+            p1 = New Point(40, toppos)
+            p2 = New Point(780, toppos)
+            e.Graphics.DrawLine(blackPen, p1, p2)
+            toppos = toppos + 30
+        Next
+        p1 = New Point(40, 120)
+        p2 = New Point(40, toppos - 30)
+        e.Graphics.DrawLine(blackPen, p1, p2)
+
+        p1 = New Point(780, 120)
+        p2 = New Point(780, toppos - 30)
+        e.Graphics.DrawLine(blackPen, p1, p2)
+
+        ' The columns at x=105 and x=170 start at 150, below the header row, and stop at 780,
+        ' above the weight row.
+        p1 = New Point(105, 150)
+        p2 = New Point(105, toppos - 300)
+        e.Graphics.DrawLine(blackPen, p1, p2)
+
+        p1 = New Point(170, 150)
+        p2 = New Point(170, toppos - 300)
+        e.Graphics.DrawLine(blackPen, p1, p2)
+
+        p1 = New Point(240, 120)
+        p2 = New Point(240, toppos - 240)
+        e.Graphics.DrawLine(blackPen, p1, p2)
+
+        ' This divider covers only the top row (120 to 150) and separates the "Version:" text at
+        ' x=610.
+        p1 = New Point(590, 120)
+        p2 = New Point(590, 150)
+        e.Graphics.DrawLine(blackPen, p1, p2)
+
+
+        ' The lines at 783 and 843 bracket the "Satsvikt" row printed at y=788, three pixels below
+        ' the column ends at 780 and 840.
+        p1 = New Point(40, toppos - 300 + 3)
+        p2 = New Point(780, toppos - 300 + 3)
+        e.Graphics.DrawLine(blackPen, p1, p2)
+
+        p1 = New Point(40, toppos - 240 + 3)
+        p2 = New Point(780, toppos - 240 + 3)
+        e.Graphics.DrawLine(blackPen, p1, p2)
+
+        ' The first data line sits at y=186, 6 px below the grid line at 180. Each row then moves
+        ' down 30 px so the text stays in step with the horizontal lines drawn above.
+        toppos = 186
+        For rad As Integer = 0 To 18
+            ' Prints at most the first 19 grid rows, and the grid must have at least that many
+            ' rows. Rows with an empty product number are skipped without using up a printed line,
+            ' so the printed lines stay packed together.
+            Rprodnr = nullhantering(DataGridView1.Rows(rad).Cells(1).Value, "S")
+            If Len(Rprodnr) <> 0 Then
+                Rprodnamn = DataGridView1.Rows(rad).Cells(2).Value
+                Rextratext = DataGridView1.Rows(rad).Cells(3).Value
+                Rvikt = DataGridView1.Rows(rad).Cells(4).Value
+                Rstvikt1 = DataGridView1.Rows(rad).Cells(5).Value
+                Rlagertyp = DataGridView1.Rows(rad).Cells(7).Value
+
+                If utsktyp = "Recept" Then
+                    e.Graphics.DrawString(MDlib.rightpad(Format(Rvikt, "###0.000")), SmallFontR, BlackFont, 160, toppos)
+                Else
+                    ' On batch sheets a zero batch weight leaves the weight cell blank instead of
+                    ' printing 0.000.
+                    If Rstvikt1 <> 0 Then
+                        e.Graphics.DrawString(MDlib.rightpad(Format(Rstvikt1, "###0.000")), SmallFontR, BlackFont, 160, toppos)
+                    End If
+                End If
+                If utsktyp = "Recept" Then
+                    e.Graphics.DrawString(Rprodnr + "  " + Rextratext, SmallFontR, BlackFont, 250, toppos)
+                Else
+                    e.Graphics.DrawString(Rprodnamn, SmallFontR, BlackFont, 250, toppos)
+                    e.Graphics.DrawString(Rextratext, SmallFontR, BlackFont, 600, toppos)
+                End If
+                toppos = toppos + 30
+            End If
+        Next
+        ' Everything fits on one page, so printing always stops here.
+        e.HasMorePages = False
+    End Sub
+
+    Private Sub EmbAntal2TB_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles EmbAntal2TB.KeyUp
+        If e.KeyCode = Keys.Enter Then
+            EMB2SumL.Text = nullhantering(EmbAntal2TB.Text, "T") * nullhantering(Embvikt2tb.Text, "T")
+            embalagraknare = 1
+            EMBTotL.Text = nullhantering(EMB1SumL.Text, "T") + nullhantering(EMB2SumL.Text, "T")
+            SatsViktTB.Text = EMBTotL.Text
+            Call OmrakningFromRecept()
+        End If
+    End Sub
+
+    Private Sub ReceptAnmarkningB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    Private Sub AnmarkingLL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnmarkningLL.Click
+
+    End Sub
+
+    Private Sub EmbAntal2TB_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles EmbAntal2TB.LostFocus
+        EMB2SumL.Text = nullhantering(EmbAntal2TB.Text, "T") * nullhantering(Embvikt2tb.Text, "T")
+        EMBTotL.Text = nullhantering(EMB1SumL.Text, "T") + nullhantering(EMB2SumL.Text, "T")
+        SatsViktTB.Text = EMBTotL.Text
+        Call OmrakningFromRecept()
+    End Sub
+
+    Private Sub RaderaReceptB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RaderaReceptB.Click
+        Dim message, caption As String
+        Dim varning As Integer
+        Dim buttons As MessageBoxButtons
+        Dim result As DialogResult
+        ' Displays the MessageBox.
+        message = "Vill du verkligen radera dennarecept permanent ?"
+        caption = "Kontrollfråga"
+        buttons = MessageBoxButtons.OKCancel
+        result = MessageBox.Show(message, caption, buttons)
+        If result = DialogResult.OK Then
+            Dim mysqlconn As Odbc.OdbcConnection
+            Dim sqlquery As String
+            Dim MyConnection As String
+
+            ' The ODBC placeholders are positional, so parameters must be added in the order the
+            ' question marks appear. Their names are not used for matching.
+            MyConnection = "DSN=" & odbcsourcer & "; " & "Database=" & receptdatabas & " " & ";Uid=v2000;Pwd=" & odbclosen
+            mysqlconn = New Odbc.OdbcConnection(MyConnection)
+            mysqlconn.Open()
+            sqlquery = "DELETE FROM Recept "
+            sqlquery += " Where receptnr = ? "
+            ' Only rows of type 'Produktion' with this recipe number are deleted. Rows of other
+            ' recipe types with the same number remain.
+            sqlquery += " And  Recepttyp = 'Produktion' "
+            Dim command As Odbc.OdbcCommand
+            command = New Odbc.OdbcCommand(sqlquery, mysqlconn)
+            command.Parameters.AddWithValue("receptnr", nullhantering(RKodTB.Text, "S") & "")
+            command.ExecuteNonQuery()
+            mysqlconn.Close()
+            Nolla()
+        End If
+
+    End Sub
+
+    Private Sub DataGridView1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
+
+    End Sub
+
+    Private Sub RaderaSatsB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RaderaSatsB.Click
+        Dim message, caption, uppgift As String
+        Dim varning As Integer
+        Dim buttons As MessageBoxButtons
+        Dim result As DialogResult
+        ' Displays the MessageBox.
+        message = "Vill du verkligen radera denna sats permanent ?"
+        caption = "Kontrollfråga"
+        buttons = MessageBoxButtons.OKCancel
+        result = MessageBox.Show(message, caption, buttons)
+        If result = DialogResult.OK Then
+
+            ' Every row from 0 to rr inclusive is logged before the batch rows are deleted. Each
+            ' log entry uses its own connection, so entries already written stay even if the
+            ' delete that follows fails.
+            For rad As Integer = 0 To rr
+
+                Rprodnr = nullhantering(DataGridView1.Rows(rad).Cells(1).Value, "S")
+                Rprodnamn = DataGridView1.Rows(rad).Cells(2).Value
+                Rextratext = DataGridView1.Rows(rad).Cells(3).Value
+                ' The logged amount comes from column 5, the batch weight column, the same one
+                ' that batch sheets print.
+                Rvikt = DataGridView1.Rows(rad).Cells(5).Value
+                Rstvikt1 = DataGridView1.Rows(rad).Cells(5).Value
+                Rversion = DataGridView1.Rows(rad).Cells(6).Value
+                RSIkod = DataGridView1.Rows(rad).Cells(6).Value
+                Rstatus = DataGridView1.Rows(rad).Cells(6).Value
+
+
+                ' The transaction id is "Sats" followed by the batch number, for example batch
+                ' 1234 gives "Sats1234".
+                uppgift = TillLagerLogg(Rprodnr, "Sats" & RKodTB.Text, Rvikt, today)
+
+
+            Next
+
+
+            Dim mysqlconn As Odbc.OdbcConnection
+            Dim sqlquery As String
+            Dim MyConnection As String
+
+            MyConnection = "DSN=" & odbcsourcer & "; " & "Database=" & receptdatabas & " " & ";Uid=v2000;Pwd=" & odbclosen
+            mysqlconn = New Odbc.OdbcConnection(MyConnection)
+            mysqlconn.Open()
+            sqlquery = "DELETE FROM Satsark "
+            sqlquery += " Where satsnr = ? "
+            Dim command As Odbc.OdbcCommand
+            command = New Odbc.OdbcCommand(sqlquery, mysqlconn)
+            command.Parameters.AddWithValue("satsnr", RKodTB.Text & "")
+            command.ExecuteNonQuery()
+            mysqlconn.Close()
+            Nolla()
+
+            ' If RKodTB held text, clearing it raises TextChanged, which runs Hamptainnerecept
+            ' again with an empty code.
+            RKodTB.Text = ""
+            SatsRB.Checked = True
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Toggles the product search controls and the "only active" box together, so they are always
+    ''' shown or hidden as a group.
+    ''' </summary>
+    Private Sub IngårIReceptToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IngårIReceptToolStripMenuItem.Click
+        If ProdnrL.Visible = True Then
+            ProdnrL.Visible = False
+            ProdnrTB.Visible = False
+            ProdnrEnterL.Visible = False
+            EndastAktivCB.Visible = False
+        Else
+            ProdnrL.Visible = True
+            ProdnrTB.Visible = True
+            ProdnrEnterL.Visible = True
+            EndastAktivCB.Visible = True
+        End If
+
+    End Sub
+
+    Private Sub ProdnrTB_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProdnrTB.TextChanged
+
+    End Sub
+
+    Private Sub ExtraMangdTB_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExtraMangdTB.TextChanged
+
+    End Sub
+    ''' <summary>
+    ''' Fills the batch combo with one entry per distinct satsnr, receptnamn and datum, newest date
+    ''' first, with ties broken by the highest batch number.
+    ''' </summary>
+    Sub Hamptasats()
+        Dim mysqlconn As Odbc.OdbcConnection
+        Dim nr, nm, dt As String
+        Dim sqlquery As String
+        Dim MyConnection As String
+        MyConnection = "DSN=" & odbcsourcer & "; " & "Database=" & receptdatabas & ";Uid=v2000;Pwd=" & odbclosen
+        mysqlconn = New Odbc.OdbcConnection(MyConnection)
+        mysqlconn.Open()
+
+
+        sqlquery = "SELECT distinct satsnr, receptnamn, datum  FROM satsark"
+        sqlquery += " order by datum desc, satsnr desc   "
+        Dim command As Odbc.OdbcCommand = New Odbc.OdbcCommand(sqlquery, mysqlconn)
+        Dim reader As Odbc.OdbcDataReader = command.ExecuteReader(CommandBehavior.CloseConnection)
+        ' The old items are cleared only when the query returns rows. On an empty result the
+        ' previous list stays, but the prompt text is still reset.
+        If reader.HasRows Then
+            ReceptkodCB.Items.Clear()
+            ReceptkodCB.Text = "Välj satsnr"
+            ReceptkodCB.Refresh()
+            Do While reader.Read()
+                nr = nullhantering(reader("satsnr"), "S")
+                nm = nullhantering(reader("receptnamn"), "S")
+                dt = nullhantering(reader("datum"), "S")
+                ReceptkodCB.Items.Add(nr & " - " & nm & " - " & dt)
+            Loop
+        End If
+        ReceptkodCB.Text = "Välj satsnr"
+        mysqlconn.Close()
+    End Sub
+
+    Private Sub ProdnrEnterL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProdnrEnterL.Click
+
+    End Sub
+
+
+    Private Sub Embvikt1tb_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Embvikt1tb.LostFocus
+        SatsViktTB.Text = nullhantering(EmbAntal1TB.Text, "T") * nullhantering(Embvikt1tb.Text, "T")
+        EMB1SumL.Text = nullhantering(EmbAntal1TB.Text, "T") * nullhantering(Embvikt1tb.Text, "T")
+        EMBTotL.Text = nullhantering(EMB1SumL.Text, "T") + nullhantering(EMB2SumL.Text, "T")
+        Call OmrakningFromRecept()
+        ' The batch weight box holds the value only while OmrakningFromRecept runs and is emptied
+        ' afterwards. The Enter and count handlers leave it filled.
+        SatsViktTB.Text = ""
+    End Sub
+
+    Private Sub Embvikt2tb_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Embvikt2tb.LostFocus
+        EMB2SumL.Text = nullhantering(EmbAntal2TB.Text, "T") * nullhantering(Embvikt2tb.Text, "T")
+        EMBTotL.Text = nullhantering(EMB1SumL.Text, "T") + nullhantering(EMB2SumL.Text, "T")
+        SatsViktTB.Text = EMBTotL.Text
+        Call OmrakningFromRecept()
+        SatsViktTB.Text = ""
+    End Sub
+
+    ''' <summary>
+    ''' Writes one LagerLogg row and always returns "Ja", whether or not a row was written. This
+    ''' uses databasnamn, not the recipe database.
+    ''' </summary>
+    Function TillLagerLogg(ByVal Artiknr As String, ByVal TransID As String, ByVal Antal As Double, ByVal Datu As String)
+        Dim resultat
+        resultat = "Ja"
+        Dim mysqlconn As Odbc.OdbcConnection
+        Dim MyConnection As String
+        MyConnection = "DSN=" & odbcsourcer & "; " & "Database=" & databasnamn & ";Uid=v2000;Pwd=" & odbclosen
+        mysqlconn = New Odbc.OdbcConnection(MyConnection)
+        mysqlconn.Open()
+        Dim sqlquery As String
+        Dim varde2 As String
+        Dim varde3 As String
+
+        sqlquery = "INSERT INTO LagerLogg "
+        varde2 = "" : varde3 = ""
+        varde2 += "clientid,"
+        varde3 += "?,"
+        varde2 += "MyTimeStamp,"
+        varde3 += "?,"
+
+        varde2 += "Datum,"
+        varde3 += "?,"
+        varde2 += "Id,"
+        varde3 += "?,"
+        varde2 += "Prodnr,"
+        varde3 += "?,"
+        varde2 += "Antal"
+        varde3 += "?"
+        sqlquery += "(" & varde2 & ") VALUES (" & varde3 & ");"
+
+        ' Product numbers of length 0 or 1 are not logged, but the connection is still opened and
+        ' closed.
+        If Len(Artiknr) > 1 Then
+            Dim command As Odbc.OdbcCommand
+            command = New Odbc.OdbcCommand(sqlquery, mysqlconn)
+            command.Parameters.AddWithValue("clientid", KlientID & "")
+            command.Parameters.AddWithValue("MyTimeStamp", gettimestamp() & "")
+            command.Parameters.AddWithValue("Datum", Datu & "")
+            command.Parameters.AddWithValue("Id", TransID & "")
+            ' The AddWithValue order must match the column list built above: clientid,
+            ' MyTimeStamp, Datum, Id, Prodnr, Antal.
+            command.Parameters.AddWithValue("Prodnr", Artiknr & "")
+            ' Antal is bound as text after passing through kommatillpunkt, not as a number.
+            command.Parameters.AddWithValue("Antal", kommatillpunkt(Antal) & "")
+            command.ExecuteNonQuery()
+        End If
+        mysqlconn.Close()
+        Return resultat
+    End Function
+
+    ''' <summary>
+    ''' Clears forpack(1) to forpack(10), so forpack must already hold at least 11 elements; index 0
+    ''' is left as it is.
+    ''' </summary>
+    Sub Hamtafargkod()
+        Dim mysqlconn As Odbc.OdbcConnection
+        Dim sqlquery, fk, rn As String
+        Dim MyConnection As String
+        For plats As Integer = 1 To 10
+            forpack(plats) = ""
+        Next
+        MyConnection = "DSN=" & odbcsourcer & "; " & "Database=" & receptdatabas & ";Uid=v2000;Pwd=" & odbclosen
+        mysqlconn = New Odbc.OdbcConnection(MyConnection)
+        mysqlconn.Open()
+
+
+        sqlquery = "SELECT fargkod, receptnr FROM recept GROUP BY fargkod, receptnr"
+
+        Dim command As Odbc.OdbcCommand = New Odbc.OdbcCommand(sqlquery, mysqlconn)
+        Dim reader As Odbc.OdbcDataReader = command.ExecuteReader(CommandBehavior.CloseConnection)
+        ll = 1
+        If reader.HasRows Then
+            ' The combo is not cleared first, so each call appends every entry again.
+            Do While reader.Read()
+                fk = nullhantering(reader("fargkod"), "S")
+                rn = nullhantering(reader("receptnr"), "S")
+
+                ' Only colour codes longer than two characters are listed. ll ends as the number
+                ' added plus one.
+                If Len(fk) > 2 Then
+                    FargkodCB.Items.Add(fk & " - " & rn)
+                    ll = ll + 1
+                End If
+            Loop
+        End If
+        mysqlconn.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Returns the remark text for a recipe, or "" when there is none. If several rows match, the
+    ''' last one read wins.
+    ''' </summary>
+    Function Hamtaanmarkning(ByVal rn As String)
+        Dim resultat
+        resultat = ""
+        Dim mysqlconn As Odbc.OdbcConnection
+        Dim sqlquery As String
+        Dim MyConnection As String
+        MyConnection = "DSN=" & odbcsourcer & "; " & "Database=" & receptdatabas & ";Uid=v2000;Pwd=" & odbclosen
+        mysqlconn = New Odbc.OdbcConnection(MyConnection)
+        mysqlconn.Open()
+        sqlquery = "SELECT * FROM anmarkning "
+        sqlquery += " Where receptnr = ? "
+        Dim command As Odbc.OdbcCommand = New Odbc.OdbcCommand(sqlquery, mysqlconn)
+        command.Parameters.AddWithValue("receptnr", rn & "")
+        Dim reader As Odbc.OdbcDataReader = command.ExecuteReader(CommandBehavior.CloseConnection)
+        If reader.HasRows Then
+            Do While reader.Read()
+                resultat = nullhantering(reader("AnmText"), "S")
+            Loop
+        End If
+        mysqlconn.Close()
+        Return resultat
+    End Function
+
+    Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label1.Click
+
+    End Sub
+
+    Private Sub RKodTB_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RKodTB.TextChanged
+        Hamptainnerecept()
+    End Sub
+
+    Private Sub SatsviktLL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SatsviktLL.Click
+
+    End Sub
+
+    Private Sub Rmaxl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rmaxl.Click
+
+    End Sub
+
+    Private Sub SdfsdaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SdfsdaToolStripMenuItem.Click
+        OmtappningsOrderF.Size = New System.Drawing.Size(300, 300)
+        OmtappningsOrderF.BringToFront()
+    End Sub
+
+    ''' <summary>
+    ''' Replaces a recipe's remark by deleting all its rows and inserting one new row, which keeps
+    ''' at most one remark per recipe. Both steps run on one connection without a transaction.
+    ''' Always returns "YES".
+    ''' </summary>
+    Function Sparanmarkning(ByVal rnr)
+
+        Dim resultat
+        Dim mysqlconn As Odbc.OdbcConnection
+        Dim sqlquery As String
+        Dim MyConnection As String
+        MyConnection = "DSN=" & odbcsourcer & "; " & "Database=" & receptdatabas & ";Uid=v2000;Pwd=" & odbclosen
+        mysqlconn = New Odbc.OdbcConnection(MyConnection)
+        mysqlconn.Open()
+
+        sqlquery = "DELETE FROM anmarkning "
+        sqlquery += " Where receptnr = ? "
+
+        Dim command As Odbc.OdbcCommand
+        command = New Odbc.OdbcCommand(sqlquery, mysqlconn)
+        command.Parameters.AddWithValue("receptnr", rnr & "")
+        command.ExecuteNonQuery()
+
+        Dim varde2 As String
+        Dim varde3 As String
+        sqlquery = "INSERT INTO  Anmarkning "
+        varde2 = "" : varde3 = ""
+
+        varde2 += "receptnr,"
+        varde3 += "?,"
+        varde2 += "AnmText"
+        varde3 += "?"
+        sqlquery += "(" & varde2 & ") VALUES (" & varde3 & ");"
+
+        command = New Odbc.OdbcCommand(sqlquery, mysqlconn)
+        command.Parameters.AddWithValue("receptnr", rnr & "")
+        ' The remark text passes through kommatillpunkt before it is stored.
+        command.Parameters.AddWithValue("AnmText", kommatillpunkt(nullhantering(AnmarkningL.Text, "S")) & "")
+        command.ExecuteNonQuery()
+        mysqlconn.Close()
+        resultat = "YES"
+
+        Return resultat
+
+    End Function
+
+    Private Sub SatsinfoGB_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SatsinfoGB.Enter
+
+    End Sub
+
+    Private Sub Emblabels1TB_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Emblabels1TB.TextChanged
+
+    End Sub
+
+    ''' <summary>
+    ''' Enter hides the product search controls, clears ingreceptnr and shows PrintDocument3 in a
+    ''' maximised preview.
+    ''' </summary>
+    Private Sub ProdnrTB_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ProdnrTB.KeyUp
+
+        If e.KeyCode = Keys.Enter Then
+            ProdnrL.Visible = False
+            ProdnrTB.Visible = False
+            ProdnrEnterL.Visible = False
+            EndastAktivCB.Visible = False
+            ingreceptnr = ""
+
+            PrintPreviewDialog1.Document = PrintDocument3
+            PrintPreviewDialog1.WindowState = FormWindowState.Maximized
+            PrintPreviewDialog1.ShowDialog()
+        End If
+    End Sub
+
+    Private Sub InfogB_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles InfogB.Click
+        ' Inserts an empty row at index r and counts it in rmax.
+        DataGridView1.Rows.Insert(r)
+        rmax = rmax + 1
+    End Sub
+
+    Private Sub EndastAktivCB_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndastAktivCB.CheckedChanged
+
+    End Sub
+End Class

@@ -1,0 +1,3 @@
+Module StartupRequest
+    Public Target As String = ""
+End Module

@@ -1,0 +1,236 @@
+Imports System.Drawing
+Imports System.Windows.Forms
+Imports System.Drawing.Printing
+Imports System.Data.DataTable
+Imports System.Data
+Imports System.Data.Odbc
+Imports VB = Microsoft.VisualBasic
+Imports System.Timers
+
+Public Class SynonymF
+
+    Dim objConn As New OdbcConnection
+    Dim objCmd As New OdbcCommand
+    Dim dtAdapter As New OdbcDataAdapter
+    Dim ds As New DataSet
+    Dim r As Integer
+    Dim c As Integer
+
+    ''' <summary>
+    ''' The builder creates the insert, update and delete commands that Update uses, based on the
+    ''' select in CreateDataSet.
+    ''' </summary>
+    Dim builder As New OdbcCommandBuilder(dtAdapter)
+
+    Private Sub SynonymF_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        Dim area, CurrentScreen As Rectangle
+        CurrentScreen = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea
+        Me.Top = (CurrentScreen.Height / 2) - (Me.Height / 2)
+        Me.Left = (CurrentScreen.Width / 2) - (Me.Width / 2)
+        Ver.Text = "Version: " & vernr
+        Huvud.Text = Prognamn & " - Synonym register"
+        datum.Text = today
+        KlientIdl.Text = "KlientID:" & KlientID
+        odbcsource.Text = "ODBCsource:" & odbcsourcer
+        databas.Text = "Databasnamn:" & databasnamn
+        Gnamn.Text = Firmanamn
+        ' The grid edits ds through this view, and Spara writes ds back to the database.
+        DataGridView1.DataSource = Me.CreateDataSet().Tables(0).DefaultView
+
+        With Me.DataGridView1.ColumnHeadersDefaultCellStyle
+            .BackColor = Color.Gray
+            .ForeColor = Color.White
+            .Font = New Font(Me.DataGridView1.Font, FontStyle.Bold)
+        End With
+        ' This needs at least two columns in Synonymreg, with the recipe code first.
+        DataGridView1.Columns(0).Width = 220
+        DataGridView1.Columns(1).Width = 220
+        hamptainnerecept()
+        AvslutaK.Select()
+    End Sub
+
+    Function CreateDataSet() As DataSet
+        Dim odbccon, strSQL As String
+        odbccon = "DSN=" & MDlib.odbcsourcer & "; Database=" & MDlib.receptdatabas & ";Uid=v2000;Pwd=" & MDlib.odbclosen
+        strSQL = ""
+        strSQL = "SELECT * FROM Synonymreg "
+        strSQL = strSQL + " order by receptnr"
+
+        objConn.ConnectionString = odbccon
+        With objCmd
+            .Connection = objConn
+            .CommandText = strSQL
+            .CommandType = CommandType.Text
+        End With
+        dtAdapter.SelectCommand = objCmd
+        dtAdapter.Fill(ds)
+        Return ds
+    End Function
+
+    Private Sub AvslutaK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AvslutaK.Click
+        Me.Close()
+    End Sub
+
+    Private Sub DataGridView1_UserAddedRow(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles DataGridView1.UserAddedRow
+
+    End Sub
+
+    Private Sub Spara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Spara.Click
+        Dim changes As DataSet = ds.GetChanges()
+        ' GetChanges returns Nothing when nothing was added, edited or deleted.
+        If Not (changes Is Nothing) Then
+            dtAdapter.Update(ds.Tables(0))
+        End If
+        ' This runs only if Update did not throw; it marks all rows unchanged so the next save
+        ' does not send them again.
+        ds.AcceptChanges()
+    End Sub
+
+    Private Sub Huvud_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Huvud.Click
+
+    End Sub
+
+    Sub hamptainnerecept()
+        ' Errors are not reported, so the form still opens when the recipe list cannot be read.
+        On Error Resume Next
+        Dim anslutning As OdbcConnection
+        Dim laskod, kod, namn, status As String
+        Dim odbccon As String = "DSN=" & MDlib.odbcsourcer & "; Database=" & MDlib.receptdatabas & ";Uid=v2000;Pwd=" & MDlib.odbclosen
+        anslutning = New OdbcConnection(odbccon)
+        anslutning.Open()
+
+        laskod = "SELECT distinct receptnr, receptnamn, status FROM recept"
+
+        laskod = laskod & " Where Recepttyp = 'Produktion' "
+
+        laskod = laskod & " order by receptnr"
+
+        Dim cmd As New OdbcCommand(laskod, anslutning)
+        Dim myreader2 As OdbcDataReader = cmd.ExecuteReader(CommandBehavior.CloseConnection)
+
+
+        If Not myreader2.HasRows Then
+
+        Else
+            ReceptkodCB.Items.Clear()
+            Do While myreader2.Read()
+
+
+                kod = MDlib.nullhantering(myreader2("receptnr"), "S")
+                namn = MDlib.nullhantering(myreader2("receptnamn"), "S")
+                status = MDlib.nullhantering(myreader2("status"), "S")
+                ReceptkodCB.Items.Add(kod & " - " & namn & " - " & status)
+            Loop
+
+        End If
+        ReceptkodCB.Text = "Välj recept"
+
+        anslutning.Close()
+    End Sub
+
+    Private Sub RensB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RensB.Click
+
+        Dim demokod As String
+        Dim i As Integer
+        For i = 0 To DataGridView1.RowCount - 1
+            demokod = DataGridView1.Rows(i).Cells(0).Value
+            If kollaomreceptfinns(demokod) = "Nej" Then
+                ' Only the cell style changes, not the data, so Spara does not store the grey
+                ' marking and a reload clears it.
+                DataGridView1.Rows(i).Cells(0).Style.BackColor = Color.Gray
+            End If
+        Next i
+
+    End Sub
+
+    Private Sub ReceptkodCB_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReceptkodCB.SelectedIndexChanged
+        MDlib.Rreceptnr = ReceptkodCB.SelectedItem
+        ' InStr gives the 1-based position of " -", and Left keeps that many characters, so "1234
+        ' - Bröd - Aktiv" gives 5 and "1234 ", with the trailing space. Text without " -" gives 0
+        ' and an empty code.
+        MDlib.Rreceptnr = Microsoft.VisualBasic.Left(MDlib.Rreceptnr, InStr(MDlib.Rreceptnr, " -"))
+        MDlib.Rreceptnr = MDlib.BLANKBORT(MDlib.Rreceptnr)
+
+        If reckoll(MDlib.Rreceptnr) = "Finns" Then
+            Dim message As String = "Receptkoden(" & MDlib.Rreceptnr & "  )Finns redan "
+            Dim caption As String = "Komponentkontroll"
+            Dim buttons As MessageBoxButtons = MessageBoxButtons.OK
+            Dim result As DialogResult
+            ' Displays the MessageBox.
+            result = MessageBox.Show(message, caption, buttons)
+            ' An OK-only box never returns 99, so a duplicate code always ends the handler here.
+            If result <> 99 Then
+                Exit Sub
+            End If
+        End If
+
+        Dim demokod As String
+        demokod = DataGridView1.Rows.Count
+
+        DataGridView1.FirstDisplayedScrollingRowIndex = DataGridView1.RowCount - 1
+        DataGridView1.DataSource.AddNew()
+        ' RowCount includes the grid's empty new-row line, so r - 1 is the row just made by
+        ' AddNew. With 5 data rows, RowCount goes from 6 to 7, r is 6 and index 5 is the added
+        ' row.
+        r = DataGridView1.RowCount - 1
+        DataGridView1.Item(0, r - 1).Value = MDlib.Rreceptnr
+        DataGridView1.CurrentCell = DataGridView1.Item(1, (r - 1))
+        DataGridView1.Refresh()
+
+    End Sub
+
+    Function reckoll(ByVal rec As String)
+        reckoll = "FinnsEj"
+        Dim i As Integer
+        For i = 0 To DataGridView1.RowCount - 1
+            ' This compares column 0 only, the recipe code.
+            If DataGridView1.Rows(i).Cells(0).Value = rec Then
+                reckoll = "Finns"
+            End If
+        Next i
+    End Function
+
+    Function kollaomreceptfinns(ByVal kod As String) As Object
+
+        kod = BLANKBORT(kod)
+        kollaomreceptfinns = "Ja"
+        If getrecept(kod) = "FinnsEj" Then
+            kollaomreceptfinns = "Nej"
+        End If
+    End Function
+
+    Function getrecept(ByVal receptnr As String)
+        On Error Resume Next
+        Dim rec(10) As Double
+
+        Dim odbccon, strSQL As String
+        odbccon = "DSN=" & MDlib.odbcsourcer & "; Database=" & MDlib.receptdatabas & ";Uid=v2000;Pwd=" & MDlib.odbclosen
+
+        Dim anslutning As Odbc.OdbcConnection
+        anslutning = New Odbc.OdbcConnection(odbccon)
+
+        Dim kmd As OdbcCommand
+
+        anslutning.Open()
+
+        strSQL = "SELECT * FROM recept "
+        strSQL = strSQL & "Where receptnr = ?"
+        strSQL = strSQL & " AND recepttyp = 'Produktion' "
+        strSQL = strSQL & " order by ordning "
+
+        kmd = New Odbc.OdbcCommand(strSQL, anslutning)
+        ' The ? is filled by position, and a Nothing code is sent as an empty string.
+        kmd.Parameters.AddWithValue("receptnr", If(receptnr, ""))
+
+        Dim myreader As Odbc.OdbcDataReader = kmd.ExecuteReader(CommandBehavior.CloseConnection)
+        getrecept = "FinnsEj"
+        While myreader.Read()
+
+            getrecept = "Finns"
+        End While
+        myreader.Close()
+
+    End Function
+
+End Class
