@@ -1,0 +1,8 @@
+#!/usr/bin/env bash
+# Builds VREC and starts it under Mono (Xvfb :99 where no display is set) against the stand-ins.
+set -e
+cd "$(dirname "$0")/.."
+bash scripts/install.sh
+. scripts/display.sh
+dotnet build src/VREC.vbproj -nologo -v q -clp:ErrorsOnly
+exec mono src/bin/Debug/net48/VREC.exe "$@"

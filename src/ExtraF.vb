@@ -1,0 +1,3 @@
+Public Class ExtraF
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class LokalInstF
+    Inherits System.Windows.Forms.Form
+End Class

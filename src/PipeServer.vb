@@ -1,0 +1,4 @@
+Module PipeServer
+    Public Sub StopPipeServer()
+    End Sub
+End Module
