@@ -3,6 +3,6 @@
 set -e
 cd "$(dirname "$0")/.."
 bash scripts/install.sh
-. scripts/display.sh
+. scripts/env.sh
 dotnet build src/VREC.vbproj -nologo -v q -clp:ErrorsOnly
 exec mono src/bin/Debug/net48/VREC.exe "$@"

@@ -4,7 +4,7 @@
 set -e
 cd "$(dirname "$0")/.."
 bash scripts/install.sh
-. scripts/display.sh
+. scripts/env.sh
 dotnet build tests/Tests.vbproj -nologo -v q -clp:ErrorsOnly
 out=$(mktemp)
 set +e

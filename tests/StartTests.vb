@@ -5,12 +5,9 @@ Public Class StartTests
     <Fact>
     Public Sub Huvudformularet_OppnarStartmenyMedInstallningarna()
         Ui.Run(Sub()
-                   Dim foretag = VREC.My.MyProject.Forms.Foretag
-                   foretag.Show()
-                   Ui.Pump()
                    Dim meny = VREC.My.MyProject.Forms.Startmeny
                    Assert.True(meny.Visible)
-                   Assert.False(foretag.Visible)
+                   Assert.False(VREC.My.MyProject.Forms.Foretag.Visible)
                    Assert.Equal("KlientID:" & VREC.My.MySettings.Default.KlientID, meny.KlientIdl.Text)
                    Assert.Equal("ODBCsource:VREC", meny.odbcsource.Text)
                    Assert.Equal("Databasnamn:NMny", meny.databas.Text)
@@ -18,7 +15,6 @@ Public Class StartTests
                    Assert.Equal("Version: " & MDlib.vernr, meny.Ver.Text)
                    Assert.Equal(DateTime.Today.ToString("yyyy-MM-dd"), meny.datum.Text)
                    Assert.EndsWith("/", MDlib.sokvag)
-                   meny.Close()
                End Sub)
     End Sub
 End Class

@@ -1,18 +1,28 @@
 Imports System.Collections.Concurrent
 Imports System.Globalization
 Imports System.Threading
+Imports VREC
 
 ''' <summary>
 ''' Runs the tests' steps on one UI thread with the Swedish culture, as the program runs its
 ''' forms, and answers the modal boxes that a step opens.
 ''' </summary>
 Public Module Ui
+    ''' <summary>The answers that the next message boxes get, in order; OK when none is left.</summary>
+    Public ReadOnly Svar As New Queue(Of DialogResult)
+    ''' <summary>The texts of the message boxes shown, and the documents of the previews shown.</summary>
+    Public ReadOnly Meddelanden As New List(Of String)
+    Public ReadOnly Forhandsvisningar As New List(Of Printing.PrintDocument)
     Private ReadOnly jobb As New BlockingCollection(Of Action)
+    Private svarare As System.Windows.Forms.Timer
     Private ReadOnly trad As Thread = StartaTrad()
 
     Private Function StartaTrad() As Thread
         Dim t As New Thread(Sub()
                                 Thread.CurrentThread.CurrentCulture = New CultureInfo("sv-SE")
+                                svarare = New System.Windows.Forms.Timer With {.Interval = 50}
+                                AddHandler svarare.Tick, AddressOf Svara
+                                svarare.Start()
                                 For Each steg As Action In jobb.GetConsumingEnumerable()
                                     steg()
                                 Next
@@ -23,11 +33,14 @@ Public Module Ui
         Return t
     End Function
 
+    ''' <summary>Runs a step on the UI thread after starting the program, and throws what it threw.</summary>
     Public Sub Run(ByVal steg As Action)
         Dim fel As Exception = Nothing
         Dim klar As New ManualResetEventSlim()
         jobb.Add(Sub()
                      Try
+                         Svar.Clear() : Meddelanden.Clear() : Forhandsvisningar.Clear()
+                         Starta()
                          steg()
                      Catch ex As Exception
                          fel = ex
@@ -36,6 +49,28 @@ Public Module Ui
                  End Sub)
         klar.Wait()
         If fel IsNot Nothing Then Throw New Exception(fel.ToString(), fel)
+    End Sub
+
+    ''' <summary>Answers an open message box and closes an open print preview, noting each.</summary>
+    Private Sub Svara(sender As Object, e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not f.Visible Then Continue For
+            If f.GetType().Name = "MessageBoxForm" Then
+                Dim falt = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Meddelanden.Add(If(falt Is Nothing, f.Text, CStr(falt.GetValue(f))))
+                f.DialogResult = If(Svar.Count > 0, Svar.Dequeue(), DialogResult.OK)
+            ElseIf TypeOf f Is PrintPreviewDialog Then
+                Forhandsvisningar.Add(CType(f, PrintPreviewDialog).Document)
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Starts the program once as it starts itself: the main form, which opens Startmeny.</summary>
+    Private Sub Starta()
+        If MDlib.odbcsourcer <> "" Then Return
+        VREC.My.MyProject.Forms.Foretag.Show()
+        Pump()
     End Sub
 
     Public Sub Pump()
