@@ -86,6 +86,8 @@ Public Class OmtappningsHistorikF
         End With
 
         dtAdapter.SelectCommand = objCmd
+        ' Unbound while it is refilled: a grid shows the new rows when it is bound anew.
+        DataGridView1.DataSource = Nothing
         ' The same ds is reused, so Fill appends to Tables(0). Callers must clear its rows first,
         ' or earlier rows would show twice.
         dtAdapter.Fill(ds)
@@ -125,10 +127,8 @@ Public Class OmtappningsHistorikF
  
     Private Sub EJKlaraRB_MouseClick(sender As Object, e As MouseEventArgs) Handles EJKlaraRB.MouseClick
 
-        ' The grid's view still points at the same table, so refilling it shows the new rows
-        ' without resetting DataSource.
         DataGridView1.DataSource.Table.Rows.Clear()
-        CreateDataSet()
+        DataGridView1.DataSource = CreateDataSet.Tables(0).DefaultView
     End Sub
 
     Private Sub AllaRB_CheckedChanged(sender As Object, e As EventArgs) Handles AllaRB.CheckedChanged
@@ -138,7 +138,7 @@ Public Class OmtappningsHistorikF
     Private Sub AllaRB_MouseClick(sender As Object, e As MouseEventArgs) Handles AllaRB.MouseClick
 
         DataGridView1.DataSource.Table.Rows.Clear()
-        CreateDataSet()
+        DataGridView1.DataSource = CreateDataSet.Tables(0).DefaultView
     End Sub
 
     Private Sub FromTB_TextChanged(sender As Object, e As EventArgs) Handles FromTB.TextChanged

@@ -3,6 +3,8 @@ Imports System.Globalization
 Imports System.Threading
 Imports VREC
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Runs the tests' steps on one UI thread with the Swedish culture, as the program runs its
 ''' forms, and answers the modal boxes that a step opens.
@@ -45,6 +47,10 @@ Public Module Ui
                      Catch ex As Exception
                          fel = ex
                      End Try
+                     ' Each test opens its forms anew, as the user does.
+                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                         If Not TypeOf f Is Foretag AndAlso Not TypeOf f Is Startmeny Then f.Close()
+                     Next
                      klar.Set()
                  End Sub)
         klar.Wait()

@@ -1,0 +1,128 @@
+Imports VREC
+
+Public Class RegisterTests
+
+    Private Shared Sub LaggTillRecept(kod As String, namn As String)
+        Db.Exec("Recept1", "INSERT INTO recept (MyTimeStamp, Receptnr, Ordning, Receptnamn, Prodnr, Vikt, Recepttyp, Status) VALUES (?, ?, 0, ?, '1001', 10, 'Produktion', 'Aktiv')",
+                Db.Unik("T"), kod, namn)
+    End Sub
+
+    <Fact>
+    Public Sub SynonymF_ReceptvalLaggerRadSomSparasOchFinnsRedanSags()
+        Dim kod As String = Db.Unik("SY")
+        LaggTillRecept(kod, "Synonymtest")
+        Ui.Run(Sub()
+                   Dim f = VREC.My.MyProject.Forms.SynonymF
+                   f.Show() : Ui.Pump()
+                   Dim post = f.ReceptkodCB.Items.Cast(Of String)().First(Function(s) s.StartsWith(kod & " - "))
+                   f.ReceptkodCB.SelectedItem = post : Ui.Pump()
+                   f.DataGridView1.CurrentCell.Value = "2001"
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Item(0, 0)
+                   f.Spara.PerformClick() : Ui.Pump()
+                   Assert.Equal("2001", Db.Scalar("Recept1", "SELECT Synprodnr FROM Synonymreg WHERE Receptnr = ?", kod))
+                   f.Close()
+
+                   f = VREC.My.MyProject.Forms.SynonymF
+                   f.Show() : Ui.Pump()
+                   Assert.Contains(kod & "|2001", Handling.Rader(f.DataGridView1))
+                   Dim antal As Integer = f.DataGridView1.RowCount
+                   f.ReceptkodCB.SelectedItem = Nothing
+                   f.ReceptkodCB.SelectedItem = post : Ui.Pump()
+                   Assert.Contains(Ui.Meddelanden, Function(m) m.Contains(kod) AndAlso m.Contains("Finns redan"))
+                   Assert.Equal(antal, f.DataGridView1.RowCount)
+                   f.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SynonymF_RensGraarKoderUtanRecept()
+        Dim kvar As String = Db.Unik("SK")
+        Dim borta As String = Db.Unik("SB")
+        LaggTillRecept(kvar, "Kvar")
+        Db.Exec("Recept1", "INSERT INTO Synonymreg (Receptnr, Synprodnr) VALUES (?, '2001'), (?, '2002')", kvar, borta)
+        Ui.Run(Sub()
+                   Dim f = VREC.My.MyProject.Forms.SynonymF
+                   f.Show() : Ui.Pump()
+                   f.RensB.PerformClick() : Ui.Pump()
+                   Dim rad = Function(k As String) f.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) Convert.ToString(r.Cells(0).Value) = k)
+                   Assert.Equal(Color.Gray, rad(borta).Cells(0).Style.BackColor)
+                   Assert.NotEqual(Color.Gray, rad(kvar).Cells(0).Style.BackColor)
+                   f.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub XtrakodregF_NyRadSparasOchVisasIgen()
+        Dim kod As String = Db.Unik("X")
+        Ui.Run(Sub()
+                   Dim f = VREC.My.MyProject.Forms.XtrakodregF
+                   f.Show() : Ui.Pump()
+                   CType(f.DataGridView1.DataSource, DataView).Table.Rows.Add(kod, "2001")
+                   f.Spara.PerformClick() : Ui.Pump()
+                   f.Close()
+                   f = VREC.My.MyProject.Forms.XtrakodregF
+                   f.Show() : Ui.Pump()
+                   Assert.Contains(kod & "|2001", Handling.Rader(f.DataGridView1))
+                   f.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SkyddsinfoReg_AndringSparasOchVisasIgen()
+        Dim kod As String = Db.Unik("K")
+        Db.Exec("Recept", "INSERT INTO Skyddsinfo (Receptnr, Skyddsblad, Parm) VALUES (?, 'Blad 1', 'F1')", kod)
+        Ui.Run(Sub()
+                   Dim f = VREC.My.MyProject.Forms.SkyddsinfoReg
+                   f.Show() : Ui.Pump()
+                   Dim rad = f.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) Convert.ToString(r.Cells(0).Value) = kod)
+                   rad.Cells(1).Value = "Blad 2"
+                   f.DataGridView1.EndEdit()
+                   CType(rad.DataBoundItem, DataRowView).EndEdit()
+                   f.Spara.PerformClick() : Ui.Pump()
+                   f.Close()
+                   f = VREC.My.MyProject.Forms.SkyddsinfoReg
+                   f.Show() : Ui.Pump()
+                   Assert.Contains(kod & "|Blad 2|F1", Handling.Rader(f.DataGridView1))
+                   f.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OmtappningsHistorikF_UrvalOchStatusvaxling()
+        Dim beordrad As String = Db.Unik("HB")
+        Dim klar As String = Db.Unik("HK")
+        Dim gammal As String = Db.Unik("HG")
+        Dim idag As String = DateTime.Today.ToString("yyyy-MM-dd")
+        Db.Exec("Recept1", "INSERT INTO OmtappningsOrder (OmtappningsID, Regdatum, Klardatum, Status) VALUES (?, ?, '', 'Beordrad'), (?, ?, ?, 'Klar'), (?, '2000-05-05', '', 'Beordrad')",
+                beordrad, idag, klar, idag, idag, gammal)
+        Ui.Run(Sub()
+                   Dim f = VREC.My.MyProject.Forms.OmtappningsHistorikF
+                   f.Show() : Ui.Pump()
+                   Dim idn = Function() Handling.Rader(f.DataGridView1).Select(Function(r) r.Split("|"c)(0)).ToList()
+                   Assert.Contains(beordrad, idn())
+                   Assert.DoesNotContain(klar, idn())
+                   Assert.DoesNotContain(gammal, idn())
+
+                   f.AllaRB.Checked = True
+                   Handling.MusKlick(f.AllaRB)
+                   Assert.Contains(klar, idn())
+
+                   f.FromTB.Text = "2000-01-01"
+                   Handling.Tangent(f.FromTB, Keys.Enter)
+                   Assert.Contains(gammal, idn())
+
+                   Dim rad = f.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) Convert.ToString(r.Cells(0).Value) = beordrad).Index
+                   Handling.CellKlick(f.DataGridView1, 3, rad)
+                   Assert.Equal("Klar", f.DataGridView1.Item(3, rad).Value)
+                   Assert.Equal(idag, f.DataGridView1.Item(2, rad).Value)
+                   rad = f.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) Convert.ToString(r.Cells(0).Value) = klar).Index
+                   Handling.CellKlick(f.DataGridView1, 3, rad)
+                   f.Spara.PerformClick() : Ui.Pump()
+                   Assert.Equal("Klar", Db.Scalar("Recept1", "SELECT Status FROM OmtappningsOrder WHERE OmtappningsID = ?", beordrad))
+                   Assert.Equal(idag, Db.Scalar("Recept1", "SELECT Klardatum FROM OmtappningsOrder WHERE OmtappningsID = ?", beordrad))
+                   Assert.Equal("Beordrad", Db.Scalar("Recept1", "SELECT Status FROM OmtappningsOrder WHERE OmtappningsID = ?", klar))
+                   Assert.Equal("", Db.Scalar("Recept1", "SELECT Klardatum FROM OmtappningsOrder WHERE OmtappningsID = ?", klar))
+                   f.Close()
+               End Sub)
+    End Sub
+End Class
