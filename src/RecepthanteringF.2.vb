@@ -129,7 +129,7 @@ slut:
 
             ' In recipe mode the widths total 800 in a 600-wide grid, so the grid scrolls
             ' sideways.
-            DataGridView1.Columns(0).Width = 0
+            DataGridView1.Columns(0).Width = DataGridView1.Columns(0).MinimumWidth
             DataGridView1.Columns(1).Width = 100
             DataGridView1.Columns(2).Width = 180
             DataGridView1.Columns(3).Width = 180

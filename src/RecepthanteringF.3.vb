@@ -636,12 +636,33 @@ Partial Public Class RecepthanteringF
 
     Private Sub ReceptutskriftToolStripMenuItem_Click(sender As Object, e As EventArgs)
         utsktyp = "Recept"
-        PrintPreviewDialog1.Document = PrintDocument1
+        PrintPreviewDialog1.Document = PrintDocument2
         PrintPreviewDialog1.ShowDialog()
 
     End Sub
 
-    Private Sub PrintDocument1_EndPrint(sender As Object, e As Printing.PrintEventArgs) Handles PrintDocument1.EndPrint
+    ''' <summary>
+    ''' Utskrift: in Receptregister the recipe sheet, previewed when Förhandsgranskning is ticked,
+    ''' else printed.
+    ''' </summary>
+    Private Sub Spara_Click(sender As Object, e As EventArgs) Handles Spara.Click
+        If ReceptRegRB.Checked = True Then
+            utsktyp = "Recept"
+            Skrivut()
+        End If
+    End Sub
+
+    Private Sub Skrivut()
+        If FG1CB.Checked = True Then
+            PrintPreviewDialog1.Document = PrintDocument2
+            PrintPreviewDialog1.WindowState = FormWindowState.Maximized
+            PrintPreviewDialog1.ShowDialog()
+        Else
+            PrintDocument2.Print()
+        End If
+    End Sub
+
+    Private Sub PrintDocument1_EndPrint(sender As Object, e As Printing.PrintEventArgs) Handles PrintDocument2.EndPrint
         ' Only a real print marks the output "Final" and closes the preview. Rendering for the
         ' preview marks it "Temp".
         If e.PrintAction = Printing.PrintAction.PrintToPrinter Then

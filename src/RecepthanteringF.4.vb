@@ -290,6 +290,16 @@ Partial Public Class RecepthanteringF
 
     End Sub
 
+    Private Sub OmtappningsorderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OmtappningsorderToolStripMenuItem.Click
+        OmtappningsOrderF.Show()
+        OmtappningsOrderF.BringToFront()
+    End Sub
+
+    Private Sub SkyddsinformationsRegisterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SkyddsinformationsRegisterToolStripMenuItem.Click
+        SkyddsinfoReg.Show()
+        SkyddsinfoReg.BringToFront()
+    End Sub
+
     Private Sub ProdnrTB_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProdnrTB.TextChanged
 
     End Sub

@@ -139,6 +139,20 @@ Partial Class RecepthanteringF
         DataGridView1.Focus()
     End Sub
 
+    ''' <summary>
+    ''' Loads the chosen recipe, the code before " - ". Setting RKodTB reloads the combo, which
+    ''' raises this event again with no item chosen; that one is passed by.
+    ''' </summary>
+    Private Sub ReceptkodCB_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReceptkodCB.SelectedIndexChanged
+        If ReceptkodCB.SelectedIndex < 0 Then Exit Sub
+        Dim kod As String = Split(ReceptkodCB.SelectedItem, " - ")(0)
+        Nolla()
+        Getrecept(kod)
+        RKodTB.Text = kod
+        ReceptnamnTB.Text = Rreceptnamn
+        AnmarkningL.Text = Hamtaanmarkning(kod)
+    End Sub
+
     Private Sub ReceptkodCB_TextUpdate(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReceptkodCB.TextUpdate
 
     End Sub
