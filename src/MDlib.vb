@@ -49,12 +49,12 @@ Module MDlib
 
     ''' <summary>
     ''' "S" gives text, "" for Nothing or DBNull; "T" gives a number, 0 for Nothing, DBNull or
-    ''' empty text.
+    ''' text that is no number.
     ''' </summary>
     Public Function nullhantering(ByVal varde As Object, ByVal typ As String) As Object
         Dim tom As Boolean = varde Is Nothing OrElse IsDBNull(varde)
         If typ = "T" Then
-            If tom OrElse Trim(CStr(varde)) = "" Then Return 0.0
+            If tom OrElse Not IsNumeric(varde) Then Return 0.0
             Return CDbl(varde)
         End If
         If tom Then Return ""

@@ -399,10 +399,10 @@ Partial Public Class RecepthanteringF
     Private Sub SatsViktTB_KeyUp(sender As Object, e As KeyEventArgs) Handles SatsViktTB.KeyUp
 
         If e.KeyCode = Keys.Return Then
-            OmrakningFromRecept()
             If nullhantering(Embvikt1tb.Text, "T") > 0 And embalagraknare = 0 Then
                 EmbAntal1TB.Text = nullhantering(SatsViktTB.Text, "T") / nullhantering(Embvikt1tb.Text, "T")
             End If
+            OmrakningFromRecept()
             SatsViktTB.Text = ""
         End If
     End Sub
@@ -649,7 +649,89 @@ Partial Public Class RecepthanteringF
         If ReceptRegRB.Checked = True Then
             utsktyp = "Recept"
             Skrivut()
+        ElseIf SatsHisRB.Checked = True Then
+            utsktyp = "Batch"
+            Skrivut()
+        ElseIf SatsRB.Checked = True Then
+            If Kollamaterial() = "Brist" Then
+                If MessageBox.Show("Brist på:" & bristartikel, "Materialkontroll", MessageBoxButtons.OKCancel) = DialogResult.Cancel Then
+                    Exit Sub
+                End If
+            End If
+            utsktyp = "Batch"
+            Skrivut()
+            If MessageBox.Show("Godkänns utskriften ?", "Kontrollera", MessageBoxButtons.OKCancel) = DialogResult.OK Then
+                NastasatsnrL.Text = getnummer("Next", "Nästa satsnr")
+                Sparasats(NastasatsnrL.Text)
+                If LagerUppCB.Checked = True Then
+                    Bokasats(NastasatsnrL.Text)
+                End If
+                Nolla()
+                RKodTB.Text = ""
+            End If
         End If
+    End Sub
+
+    ''' <summary>Stores the batch's rows in Satsark under its number, one row a product.</summary>
+    Private Sub Sparasats(ByVal satsnr As String)
+        Dim mysqlconn As New Odbc.OdbcConnection("DSN=" & odbcsourcer & "; Database=" & receptdatabas & ";Uid=v2000;Pwd=" & odbclosen)
+        mysqlconn.Open()
+        For rad As Integer = 0 To 18
+            Rprodnr = nullhantering(DataGridView1.Rows(rad).Cells(1).Value, "S")
+            If Len(Rprodnr) > 0 Then
+                Dim command As New Odbc.OdbcCommand("INSERT INTO Satsark (MyTimeStamp, Satsnr, Datum, Receptnr, Receptnamn, Prodnr, Prodnamn, Extratext, Vikt, Satsvikt, LagerTyp) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", mysqlconn)
+                command.Parameters.AddWithValue("MyTimeStamp", gettimestamp())
+                command.Parameters.AddWithValue("Satsnr", satsnr)
+                command.Parameters.AddWithValue("Datum", today)
+                command.Parameters.AddWithValue("Receptnr", RKodTB.Text)
+                command.Parameters.AddWithValue("Receptnamn", ReceptnamnTB.Text)
+                command.Parameters.AddWithValue("Prodnr", Rprodnr)
+                command.Parameters.AddWithValue("Prodnamn", nullhantering(DataGridView1.Rows(rad).Cells(2).Value, "S"))
+                command.Parameters.AddWithValue("Extratext", nullhantering(DataGridView1.Rows(rad).Cells(3).Value, "S"))
+                command.Parameters.AddWithValue("Vikt", nullhantering(DataGridView1.Rows(rad).Cells(4).Value, "T"))
+                command.Parameters.AddWithValue("Satsvikt", nullhantering(DataGridView1.Rows(rad).Cells(5).Value, "T"))
+                command.Parameters.AddWithValue("LagerTyp", nullhantering(DataGridView1.Rows(rad).Cells(7).Value, "S"))
+                command.ExecuteNonQuery()
+            End If
+        Next
+        mysqlconn.Close()
+    End Sub
+
+    ''' <summary>Writes each row's batch weight out of stock, with the Id "Sats" and the batch number.</summary>
+    Private Sub Bokasats(ByVal satsnr As String)
+        For rad As Integer = 0 To 18
+            Rprodnr = nullhantering(DataGridView1.Rows(rad).Cells(1).Value, "S")
+            TillLagerLogg(Rprodnr, "Sats" & satsnr, -nullhantering(DataGridView1.Rows(rad).Cells(5).Value, "T"), today)
+        Next
+    End Sub
+
+    Private Sub LagerLoggToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LagerLoggToolStripMenuItem.Click
+        Bokasats(RKodTB.Text)
+    End Sub
+
+    ''' <summary>Loads a stored batch from Satsark into the grid, its rows in the order they were stored.</summary>
+    Private Sub Getsats(ByVal satsnr As String)
+        Dim mysqlconn As New Odbc.OdbcConnection("DSN=" & odbcsourcer & "; Database=" & receptdatabas & ";Uid=v2000;Pwd=" & odbclosen)
+        mysqlconn.Open()
+        Dim command As New Odbc.OdbcCommand("SELECT * FROM Satsark WHERE Satsnr = ? ORDER BY MyTimeStamp", mysqlconn)
+        command.Parameters.AddWithValue("Satsnr", satsnr)
+        Dim reader As Odbc.OdbcDataReader = command.ExecuteReader(CommandBehavior.CloseConnection)
+        Dim rad As Integer = 0
+        Do While reader.Read()
+            Rreceptnamn = nullhantering(reader("Receptnamn"), "S")
+            DataGridView1.Item(1, rad).Value = nullhantering(reader("Prodnr"), "S")
+            DataGridView1.Item(2, rad).Value = nullhantering(reader("Prodnamn"), "S")
+            DataGridView1.Item(3, rad).Value = nullhantering(reader("Extratext"), "S")
+            DataGridView1.Item(4, rad).Value = nullhantering(reader("Vikt"), "T")
+            DataGridView1.Item(5, rad).Value = nullhantering(reader("Satsvikt"), "T")
+            DataGridView1.Item(7, rad).Value = nullhantering(reader("LagerTyp"), "S")
+            rad = rad + 1
+        Loop
+        mysqlconn.Close()
+        rr = rad - 1
+        rmaxl.Text = rr
+        ReceptnamnTB.Text = Rreceptnamn
+        SummeringRecept()
     End Sub
 
     Private Sub Skrivut()

@@ -307,6 +307,93 @@ Partial Public Class RecepthanteringF
     Private Sub ExtraMangdTB_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExtraMangdTB.TextChanged
 
     End Sub
+
+    ''' <summary>
+    ''' Fills Emb1CB and Emb2CB with the recipe's packaging from produktemb, kept 1-based in
+    ''' forpack, embvikt, embtolerans, ExtraText and emblabel in the order of the lists.
+    ''' </summary>
+    Sub Hamtaemballage(ByVal rn As String)
+        Dim mysqlconn As New Odbc.OdbcConnection("DSN=" & odbcsourcer & "; Database=" & receptdatabas & ";Uid=v2000;Pwd=" & odbclosen)
+        mysqlconn.Open()
+        Dim command As New Odbc.OdbcCommand("SELECT * FROM produktemb WHERE receptnr = ? ORDER BY mytimestamp", mysqlconn)
+        command.Parameters.AddWithValue("receptnr", rn & "")
+        Dim reader As Odbc.OdbcDataReader = command.ExecuteReader(CommandBehavior.CloseConnection)
+        Dim plats As Integer = 0
+        Do While reader.Read() And plats < 50
+            plats = plats + 1
+            forpack(plats) = nullhantering(reader("Emballage"), "S")
+            embvikt(plats) = nullhantering(reader("Vikt"), "T")
+            embtolerans(plats) = nullhantering(reader("Tolerans"), "S")
+            ExtraText(plats) = nullhantering(reader("Extratext"), "S")
+            emblabel(plats) = nullhantering(reader("Label"), "S")
+            Emb1CB.Items.Add(forpack(plats))
+            Emb2CB.Items.Add(forpack(plats))
+        Loop
+        mysqlconn.Close()
+    End Sub
+
+    Private Sub Emb1CB_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Emb1CB.SelectedIndexChanged
+        Dim plats As Integer = Emb1CB.SelectedIndex + 1
+        If plats < 1 Then Exit Sub
+        Embtext1TB.Text = ExtraText(plats)
+        Embvikt1tb.Text = embvikt(plats)
+        Embtol1TB.Text = embtolerans(plats)
+        Emblabels1TB.Text = emblabel(plats)
+    End Sub
+
+    Private Sub Emb2CB_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Emb2CB.SelectedIndexChanged
+        Dim plats As Integer = Emb2CB.SelectedIndex + 1
+        If plats < 1 Then Exit Sub
+        Embtext2TB.Text = ExtraText(plats)
+        Embvikt2tb.Text = embvikt(plats)
+        Embtol2TB.Text = embtolerans(plats)
+        Emblabels2TB.Text = emblabel(plats)
+    End Sub
+
+    Private Sub EmbAntal1TB_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles EmbAntal1TB.KeyUp
+        If e.KeyCode = Keys.Enter Then
+            EMB1SumL.Text = nullhantering(EmbAntal1TB.Text, "T") * nullhantering(Embvikt1tb.Text, "T")
+            embalagraknare = 1
+            EMBTotL.Text = nullhantering(EMB1SumL.Text, "T") + nullhantering(EMB2SumL.Text, "T")
+            SatsViktTB.Text = EMBTotL.Text
+            Call OmrakningFromRecept()
+        End If
+    End Sub
+
+    Private Sub EmbAntal1TB_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles EmbAntal1TB.LostFocus
+        EMB1SumL.Text = nullhantering(EmbAntal1TB.Text, "T") * nullhantering(Embvikt1tb.Text, "T")
+        EMBTotL.Text = nullhantering(EMB1SumL.Text, "T") + nullhantering(EMB2SumL.Text, "T")
+        SatsViktTB.Text = EMBTotL.Text
+        Call OmrakningFromRecept()
+    End Sub
+
+    ''' <summary>A count or a package weight typed keeps that package's sum and the total up to date.</summary>
+    Private Sub EmbAntal1TB_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles EmbAntal1TB.TextChanged, Embvikt1tb.TextChanged
+        EMB1SumL.Text = nullhantering(EmbAntal1TB.Text, "T") * nullhantering(Embvikt1tb.Text, "T")
+        EMBTotL.Text = nullhantering(EMB1SumL.Text, "T") + nullhantering(EMB2SumL.Text, "T")
+    End Sub
+
+    Private Sub EmbAntal2TB_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles EmbAntal2TB.TextChanged, Embvikt2tb.TextChanged
+        EMB2SumL.Text = nullhantering(EmbAntal2TB.Text, "T") * nullhantering(Embvikt2tb.Text, "T")
+        EMBTotL.Text = nullhantering(EMB1SumL.Text, "T") + nullhantering(EMB2SumL.Text, "T")
+    End Sub
+
+    ''' <summary>Leaving the wanted batch weight recalculates, as Enter does, when it holds a weight.</summary>
+    Private Sub SatsViktTB_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles SatsViktTB.LostFocus
+        If nullhantering(SatsViktTB.Text, "T") > 0 Then
+            OmrakningFromRecept()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' While the user types a wanted batch weight, the count of the first package follows it (and
+    ''' so its sum and the total), as long as no count was entered by hand.
+    ''' </summary>
+    Private Sub SatsViktTB_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SatsViktTB.TextChanged
+        If SatsViktTB.Focused And nullhantering(SatsViktTB.Text, "T") > 0 And nullhantering(Embvikt1tb.Text, "T") > 0 And embalagraknare = 0 Then
+            EmbAntal1TB.Text = nullhantering(SatsViktTB.Text, "T") / nullhantering(Embvikt1tb.Text, "T")
+        End If
+    End Sub
     ''' <summary>
     ''' Fills the batch combo with one entry per distinct satsnr, receptnamn and datum, newest date
     ''' first, with ties broken by the highest batch number.

@@ -147,10 +147,20 @@ Partial Class RecepthanteringF
         If ReceptkodCB.SelectedIndex < 0 Then Exit Sub
         Dim kod As String = Split(ReceptkodCB.SelectedItem, " - ")(0)
         Nolla()
+        If SatsHisRB.Checked = True Then
+            Getsats(kod)
+            RKodTB.Text = kod
+            ' RKodTB's change emptied the list; the batches are listed again.
+            Hamptasats()
+            Exit Sub
+        End If
         Getrecept(kod)
         RKodTB.Text = kod
         ReceptnamnTB.Text = Rreceptnamn
         AnmarkningL.Text = Hamtaanmarkning(kod)
+        If SatsRB.Checked = True Then
+            Hamtaemballage(kod)
+        End If
     End Sub
 
     Private Sub ReceptkodCB_TextUpdate(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReceptkodCB.TextUpdate
@@ -173,13 +183,12 @@ Partial Class RecepthanteringF
         SatsViktTB.Text = SatsviktLL.Text
 
         If e.KeyCode = Keys.Enter Then
-            OmrakningFromRecept()
-
             ' Package count = batch weight / package weight, e.g. 500 / 25 = 20. It is not
             ' rounded, so 500 / 30 gives 16.67. The > 0 check prevents division by zero.
             If nullhantering(Embvikt1tb.Text, "T") > 0 And embalagraknare = 0 Then
                 EmbAntal1TB.Text = nullhantering(SatsViktTB.Text, "T") / nullhantering(Embvikt1tb.Text, "T")
             End If
+            OmrakningFromRecept()
 
             SatsViktTB.Text = ""
         End If
