@@ -38,8 +38,8 @@ Public Class EmballageF
         MyGrid.BackColor = Color.Gray
         MyGrid.ForeColor = Color.White
         MyGrid.Font = New Font(DataGridView1.Font, FontStyle.Regular)
-        DataGridView1.Columns(0).Width = 0
-        DataGridView1.Columns(1).Width = 0
+        DataGridView1.Columns(0).Width = DataGridView1.Columns(0).MinimumWidth
+        DataGridView1.Columns(1).Width = DataGridView1.Columns(1).MinimumWidth
         DataGridView1.Columns(3).DefaultCellStyle.Format = "N3"
         DataGridView1.Columns(3).Width = 260
         DataGridView1.Columns(4).Width = 60
@@ -82,6 +82,8 @@ Public Class EmballageF
         End With
         ' Ange vilket command som ska användas för att hämta det data som ska fyllas i det dataset som ska binda till en grid.
         dtAdapter.SelectCommand = objCmd
+        ' Unbound while it is refilled: a grid shows the new rows when it is bound anew.
+        DataGridView1.DataSource = Nothing
 
         ' Nu lämnas arbete över till dtAdapter-objektet.
         ' DtAdapter-objektet kopplar upp sig till databasen, 
@@ -122,7 +124,7 @@ Public Class EmballageF
             ' Receptnr has already been updated by TextChanged, so the reload uses the typed
             ' recipe number.
             DataGridView1.DataSource.Table.Rows.Clear()
-            CreateDataSet()
+            DataGridView1.DataSource = CreateDataSet.Tables(0).DefaultView
         End If
     End Sub
 
@@ -175,7 +177,7 @@ Public Class EmballageF
         ' adds a new row.
         sparaEMB()
         DataGridView1.DataSource.Table.Rows.Clear()
-        CreateDataSet()
+        DataGridView1.DataSource = CreateDataSet.Tables(0).DefaultView
 
     End Sub
 
