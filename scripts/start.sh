@@ -5,4 +5,5 @@ cd "$(dirname "$0")/.."
 bash scripts/install.sh
 . scripts/env.sh
 dotnet build src/VREC.vbproj -nologo -v q -clp:ErrorsOnly
+cp stubs/DradariaMeny/bin/Debug/net48/DradariaMeny.exe src/bin/Debug/net48/
 exec mono src/bin/Debug/net48/VREC.exe "$@"

@@ -6,6 +6,7 @@ cd "$(dirname "$0")/.."
 bash scripts/install.sh
 . scripts/env.sh
 dotnet build tests/Tests.vbproj -nologo -v q -clp:ErrorsOnly
+cp stubs/DradariaMeny/bin/Debug/net48/DradariaMeny.exe tests/bin/Debug/net48/
 out=$(mktemp)
 set +e
 (cd tests/bin/Debug/net48 && mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe Tests.dll -noshadow) 2>&1 | tee "$out"

@@ -28,6 +28,24 @@ Public Class Startmeny
         odbcsource.Text = "ODBCsource:" & odbcsourcer
         databas.Text = "Databasnamn:" & databasnamn
         Gnamn.Text = Firmanamn
+        PipeServer.StartPipeServer(Me)
+    End Sub
+
+    Private Sub Startmeny_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        OppnaRutin(StartupRequest.Target)
+    End Sub
+
+    ''' <summary>Opens the routine of a startup request's code, or brings the menu forward.</summary>
+    Sub OppnaRutin(ByVal kod As String)
+        Select Case kod
+            Case "REC 01"
+                ReceptHantB.PerformClick()
+            Case "REC 02"
+                OmtappB.PerformClick()
+            Case Else
+                Me.Activate()
+                Me.BringToFront()
+        End Select
     End Sub
 
     Private Sub AvslutaK_Click(sender As System.Object, e As System.EventArgs) Handles AvslutaK.Click

@@ -2,7 +2,9 @@
 # Starts VREC's stand-ins, leaving running ones alone:
 # - the SQL Server: MariaDB (own data folder, 127.0.0.1:13306, case-insensitive names, every login
 #   taken) with VREC's schema (src/sql) and the sample rows, behind the TOP adapter on :13307;
-# - the printer: CUPS with a cups-pdf printer "PDF" as the default (pages land in ~/PDF).
+# - the printer: CUPS with a cups-pdf printer "PDF" as the default (pages land in ~/PDF);
+# - the suite's menu program (stubs/DradariaMeny, built here; the start and test scripts put it
+#   in the program folder) and the FTP server of its update (stubs/ftp.sh).
 set -e
 here=$(cd "$(dirname "$0")" && pwd)
 data=/var/tmp/vrec-mariadb
@@ -26,6 +28,9 @@ if ! (exec 3<>/dev/tcp/127.0.0.1/13307) 2>/dev/null; then
   nohup mono "$here/TopAdapter/bin/Debug/net48/TopAdapter.exe" 13307 $port >/var/tmp/vrec-adapter.log 2>&1 &
   for i in $(seq 40); do (exec 3<>/dev/tcp/127.0.0.1/13307) 2>/dev/null && break; sleep 0.25; done
 fi
+
+dotnet build "$here/DradariaMeny/DradariaMeny.vbproj" -nologo -v q -clp:ErrorsOnly >/dev/null
+bash "$here/ftp.sh"
 
 if ! lpstat -r 2>/dev/null | grep -q "is running"; then
   (cupsd || /usr/sbin/cupsd) >/dev/null 2>&1

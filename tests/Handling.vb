@@ -17,6 +17,10 @@ Public Module Handling
         Anropa(ctrl, "OnKeyUp", New KeyEventArgs(tangent))
     End Sub
 
+    Public Sub Klick(ctrl As Control)
+        Anropa(ctrl, "OnClick", EventArgs.Empty)
+    End Sub
+
     Public Sub MusKlick(ctrl As Control)
         Anropa(ctrl, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
     End Sub

@@ -74,7 +74,7 @@ Public Module Ui
 
     ''' <summary>Starts the program once as it starts itself: the main form, which opens Startmeny.</summary>
     Private Sub Starta()
-        If MDlib.odbcsourcer <> "" Then Return
+        If Application.OpenForms.OfType(Of Startmeny)().Any() Then Return
         VREC.My.MyProject.Forms.Foretag.Show()
         Pump()
     End Sub
