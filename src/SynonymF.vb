@@ -169,7 +169,11 @@ Public Class SynonymF
         demokod = DataGridView1.Rows.Count
 
         DataGridView1.FirstDisplayedScrollingRowIndex = DataGridView1.RowCount - 1
+        ' Without its new-row line while the row is added: Mono's grid otherwise takes the added
+        ' row of an empty register for one the user added there, and fails.
+        DataGridView1.AllowUserToAddRows = False
         DataGridView1.DataSource.AddNew()
+        DataGridView1.AllowUserToAddRows = True
         ' RowCount includes the grid's empty new-row line, so r - 1 is the row just made by
         ' AddNew. With 5 data rows, RowCount goes from 6 to 7, r is 6 and index 5 is the added
         ' row.

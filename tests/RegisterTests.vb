@@ -17,7 +17,7 @@ Public Class RegisterTests
                    Dim post = f.ReceptkodCB.Items.Cast(Of String)().First(Function(s) s.StartsWith(kod & " - "))
                    f.ReceptkodCB.SelectedItem = post : Ui.Pump()
                    f.DataGridView1.CurrentCell.Value = "2001"
-                   f.DataGridView1.CurrentCell = f.DataGridView1.Item(0, 0)
+                   f.BindingContext(f.DataGridView1.DataSource).EndCurrentEdit()
                    f.Spara.PerformClick() : Ui.Pump()
                    Assert.Equal("2001", Db.Scalar("Recept1", "SELECT Synprodnr FROM Synonymreg WHERE Receptnr = ?", kod))
                    f.Close()
