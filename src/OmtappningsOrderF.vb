@@ -318,9 +318,12 @@ Public Class OmtappningsOrderF
         utsktyp = "Batch"
 
         If FG1CB.CheckState = CheckState.Checked Then
+            Dim skrivarstyrning As PrintController = PrintDocument1.PrintController
             PrintPreviewDialog1.Document = PrintDocument1
             PrintPreviewDialog1.WindowState = FormWindowState.Maximized
             PrintPreviewDialog1.ShowDialog()
+            ' Mono's preview leaves its own controller on the document; put the printer's back so a later Print prints.
+            PrintDocument1.PrintController = skrivarstyrning
         Else
 
             PrintDocument1.PrinterSettings.Copies = CShort(1)

@@ -736,9 +736,12 @@ Partial Public Class RecepthanteringF
 
     Private Sub Skrivut()
         If FG1CB.Checked = True Then
+            Dim skrivarstyrning As Printing.PrintController = PrintDocument2.PrintController
             PrintPreviewDialog1.Document = PrintDocument2
             PrintPreviewDialog1.WindowState = FormWindowState.Maximized
             PrintPreviewDialog1.ShowDialog()
+            ' Mono's preview leaves its own controller on the document; put the printer's back so a later Print prints.
+            PrintDocument2.PrintController = skrivarstyrning
         Else
             PrintDocument2.Print()
         End If

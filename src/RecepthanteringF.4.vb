@@ -658,9 +658,12 @@ Partial Public Class RecepthanteringF
             EndastAktivCB.Visible = False
             ingreceptnr = ""
 
+            Dim skrivarstyrning As Printing.PrintController = PrintDocument3.PrintController
             PrintPreviewDialog1.Document = PrintDocument3
             PrintPreviewDialog1.WindowState = FormWindowState.Maximized
             PrintPreviewDialog1.ShowDialog()
+            ' Mono's preview leaves its own controller on the document; put the printer's back so a later Print prints.
+            PrintDocument3.PrintController = skrivarstyrning
         End If
     End Sub
 

@@ -43,8 +43,11 @@ Public Class Testform
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' The preview raises PrintPage to render the page without printing.
+        Dim skrivarstyrning As PrintController = PrintDocument1.PrintController
         PrintPreviewDialog1.Document = PrintDocument1
         PrintPreviewDialog1.ShowDialog()
+        ' Mono's preview leaves its own controller on the document; put the printer's back so a later Print prints.
+        PrintDocument1.PrintController = skrivarstyrning
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
@@ -57,8 +60,11 @@ Public Class Testform
     End Sub
 
     Private Sub UtskriftToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UtskriftToolStripMenuItem.Click
+        Dim skrivarstyrning As PrintController = PrintDocument1.PrintController
         PrintPreviewDialog1.Document = PrintDocument1
         PrintPreviewDialog1.ShowDialog()
+        ' Mono's preview leaves its own controller on the document; put the printer's back so a later Print prints.
+        PrintDocument1.PrintController = skrivarstyrning
     End Sub
 
     Private Sub DirektutskriftToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DirektutskriftToolStripMenuItem.Click

@@ -66,6 +66,10 @@ Public Class OmtappningTests
                    f.EMBTB.Text = "5 l plåtburk"
                    f.ViktTB.Text = "5"
                    f.AntalTB.Text = "3"
+                   ' A preview first, not approved, then the print.
+                   f.FG1CB.Checked = True
+                   Ui.Svar.Enqueue(DialogResult.Cancel)
+                   f.UtskriftB.PerformClick() : Ui.Pump()
                    f.FG1CB.Checked = False
                    Dim fore = Pdf.Filer()
                    Ui.Svar.Enqueue(DialogResult.Cancel)

@@ -57,7 +57,7 @@ Public Module Ui
         If fel IsNot Nothing Then Throw New Exception(fel.ToString(), fel)
     End Sub
 
-    ''' <summary>Answers an open message box and closes an open print preview, noting each.</summary>
+    ''' <summary>Answers an open message box, and draws an open print preview's pages as the user sees them before closing it, noting each.</summary>
     Private Sub Svara(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Visible Then Continue For
@@ -67,6 +67,7 @@ Public Module Ui
                 f.DialogResult = If(Svar.Count > 0, Svar.Dequeue(), DialogResult.OK)
             ElseIf TypeOf f Is PrintPreviewDialog Then
                 Forhandsvisningar.Add(CType(f, PrintPreviewDialog).Document)
+                f.Controls.OfType(Of PrintPreviewControl)().First().Refresh()
                 f.Close()
             End If
         Next
