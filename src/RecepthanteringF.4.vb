@@ -13,8 +13,7 @@ Partial Public Class RecepthanteringF
         e.Graphics.DrawString("EXEMPELFABRIKEN", LargeFontB, BlackFont, 40, toppos)
 
         If utsktyp = "Batch" Then
-            ' When a historic batch is chosen, the combo text is the whole item built in
-            ' Hamptasats ("nr - name - date"), so all of it is printed after "Batch nr:".
+            ' When a historic batch is chosen, the combo text is its number.
             If SatsHisRB.Checked = True Then
                 e.Graphics.DrawString("Batch nr: " & ReceptkodCB.Text, LargeFontB, BlackFont, 580, toppos)
                 toppos = toppos + 20

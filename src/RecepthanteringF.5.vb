@@ -115,6 +115,9 @@ Partial Class RecepthanteringF
     ''' SendKeys sends the keys to whichever control has focus, so the Focus call has to come first.
     ''' </summary>
     Private Sub ReceptkodCB_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReceptkodCB.Validated
+        ' Once for each recipe chosen, as on Windows: Mono raises Validated again at later focus changes.
+        If Not receptvald Then Exit Sub
+        receptvald = False
         If SatsRB.Checked = True Then
             SatsViktTB.Focus()
             SendKeys.Send("{Right}")
@@ -127,6 +130,8 @@ Partial Class RecepthanteringF
         End If
 
     End Sub
+
+    Private receptvald As Boolean
 
     ''' <summary>
     ''' Puts back the name and code captured in RecepthanteringF_Activated, so text typed here is
@@ -146,15 +151,21 @@ Partial Class RecepthanteringF
     Private Sub ReceptkodCB_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReceptkodCB.SelectedIndexChanged
         If ReceptkodCB.SelectedIndex < 0 Then Exit Sub
         Dim kod As String = Split(ReceptkodCB.SelectedItem, " - ")(0)
+        ' For Mono, whose drop-down list chooses its item again when it closes at the next click.
+        If kod = RKodTB.Text Then Exit Sub
         Nolla()
         If SatsHisRB.Checked = True Then
             Getsats(kod)
             RKodTB.Text = kod
-            ' RKodTB's change emptied the list; the batches are listed again.
+            ' RKodTB's change emptied the list; the batches are listed again, and the chosen
+            ' batch's number is shown (LostFocus puts Rreceptnr back), for its sheet to print.
             Hamptasats()
+            Rreceptnr = kod
+            ReceptkodCB.Text = kod
             Exit Sub
         End If
         Getrecept(kod)
+        receptvald = True
         RKodTB.Text = kod
         ReceptnamnTB.Text = Rreceptnamn
         AnmarkningL.Text = Hamtaanmarkning(kod)

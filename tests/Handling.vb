@@ -35,6 +35,39 @@ Public Module Handling
         Anropa(grid, "OnCellContentClick", New DataGridViewCellEventArgs(kolumn, rad))
     End Sub
 
+    ''' <summary>
+    ''' Real key presses and clicks on the display (xdotool), handled by a message loop as the
+    ''' program's own (DoEvents passes keys by the forms' key handling), until a while after.
+    ''' </summary>
+    Public Sub Xdo(argument As String)
+        Dim p As Process = Process.Start(New ProcessStartInfo("xdotool", argument) With {.UseShellExecute = False})
+        Dim slinga As New ApplicationContext()
+        Dim efter As Integer = 0
+        Dim klocka As New Timer With {.Interval = 100}
+        AddHandler klocka.Tick, Sub()
+                                    If p.HasExited Then efter += 1
+                                    If efter = 3 Then klocka.Stop() : slinga.ExitThread()
+                                End Sub
+        klocka.Start()
+        Application.Run(slinga)
+    End Sub
+
+    Public Sub MusKlickPa(ctrl As Control, x As Integer, y As Integer)
+        Dim p As Point = ctrl.PointToScreen(New Point(x, y))
+        Xdo("mousemove --sync " & p.X & " " & p.Y & " click 1")
+    End Sub
+
+    Public Sub KlickICell(grid As DataGridView, kolumn As Integer, rad As Integer)
+        Dim r As Rectangle = grid.GetCellDisplayRectangle(kolumn, rad, False)
+        MusKlickPa(grid, r.X + r.Width \ 2, r.Y + r.Height \ 2)
+    End Sub
+
+    ''' <summary>Opens a combo's list with its arrow and clicks its first item, as the user does.</summary>
+    Public Sub ValjForstaMedMusen(cb As ComboBox)
+        MusKlickPa(cb, cb.Width - 8, cb.Height \ 2)
+        MusKlickPa(cb, 20, cb.Height + cb.ItemHeight \ 2 + 2)
+    End Sub
+
     ''' <summary>The grid rows, each as the text of its cells, for comparing with what was saved.</summary>
     Public Function Rader(grid As DataGridView) As List(Of String)
         Return grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).

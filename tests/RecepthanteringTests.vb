@@ -49,6 +49,31 @@ Public Class RecepthanteringTests
                End Sub)
     End Sub
 
+    ''' <summary>A recipe first in the list, for choosing it with the mouse.</summary>
+    Friend Shared Function ForstaRecept() As String
+        Db.Exec("Recept1", "DELETE FROM recept WHERE receptnr LIKE '0%'")
+        Dim kod As String = "0" & Db.Unik("RT")
+        LaggTillRecept(kod, "Tangentrecept", "Aktiv", "1001", 30, "1002", 20)
+        Return kod
+    End Function
+
+    <Fact>
+    Public Sub ProduktnrOchEnterIGridenEfterValtReceptGerNamnet()
+        Dim kod As String = ForstaRecept()
+        Ui.Run(Sub()
+                   Dim f = Oppna(Function(x) x.ReceptRegRB)
+                   Handling.ValjForstaMedMusen(f.ReceptkodCB)
+                   Assert.Equal(kod, f.RKodTB.Text)
+                   ' Leaving the combo puts the cursor in Fritext once; then the grid keeps it.
+                   Handling.KlickICell(f.DataGridView1, 1, 2)
+                   Handling.KlickICell(f.DataGridView1, 1, 2)
+                   Handling.Xdo("type 1003")
+                   Handling.Xdo("key Return")
+                   Assert.Equal("Härdare H1", f.DataGridView1.Item(2, 2).Value)
+                   Assert.Equal("", f.TextBox1.Text)
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub NyttReceptSparasErsattsOchRaderas()
         Dim kod As String = Db.Unik("RN")

@@ -112,6 +112,20 @@ Public Class SatsTests
     End Sub
 
     <Fact>
+    Public Sub OnskadViktIKolumn6OchEnterSkalarSatsenEfterValtRecept()
+        RecepthanteringTests.ForstaRecept()
+        Ui.Run(Sub()
+                   Dim f = RecepthanteringTests.Oppna(Function(x) x.SatsRB)
+                   Handling.ValjForstaMedMusen(f.ReceptkodCB)
+                   Handling.KlickICell(f.DataGridView1, 6, 1)
+                   Handling.KlickICell(f.DataGridView1, 6, 1)
+                   Handling.Xdo("type 10")
+                   Handling.Xdo("key Return")
+                   Assert.Equal({15.0, 10.0}, Satsvikter(f))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub HistoriskSatsLaddasBokasOchRaderasMedLagretTillbaka()
         Dim nr As String = Db.Unik("H")
         Db.Exec("Recept1", "INSERT INTO Satsark (MyTimeStamp, Satsnr, Datum, Receptnr, Receptnamn, Prodnr, Prodnamn, Extratext, Vikt, Satsvikt, LagerTyp) VALUES (?, ?, '2099-01-01', 'R', 'Historisk', '1003', 'Härdare H1', '', 3, 6, ''), (?, ?, '2099-01-01', 'R', 'Historisk', '1004', 'Lösningsmedel', '', 2, 4, '')",
@@ -125,6 +139,8 @@ Public Class SatsTests
                    Assert.Equal("1003", f.DataGridView1.Item(1, 0).Value)
                    Assert.Equal(4.0, f.DataGridView1.Item(5, 1).Value)
                    Assert.Contains(f.ReceptkodCB.Items.Cast(Of String)(), Function(s) s.StartsWith(nr & " - "))
+                   ' The batch sheet prints the combo's text after "Batch nr:".
+                   Assert.Equal(nr, f.ReceptkodCB.Text)
 
                    f.Spara.PerformClick() : Ui.Pump()
                    Assert.Same(f.PrintDocument2, Assert.Single(Ui.Forhandsvisningar))
