@@ -337,6 +337,8 @@ Public Class OmtappningsOrderF
             ' From here on, a statement that throws is skipped and the next one runs. A failed
             ' save therefore does not stop the stock booking or the clearing done by nolla.
             On Error Resume Next
+            ' For Mono, which raises no Activated when a dialog closes: the boxes are copied as then.
+            OmtappningsOrderF_Activated(Me, EventArgs.Empty)
             saveomtappningsordern()
             If CDbl(AntalTB.Text) > 0 Then
                 Dim pemballage As String

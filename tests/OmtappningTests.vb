@@ -98,6 +98,11 @@ Public Class OmtappningTests
                    f.SynonymTB.Text = "1003"
                    Handling.Tangent(f.SynonymTB, Keys.Enter)
                    Assert.Equal("Härdare H1", f.Synnamnl.Text)
+                   f.EMBTB.Text = "1 l plåtburk"
+                   f.AntalTB.Text = "1"
+                   Dim id As String = f.NastaOmtappningsIDl.Text
+                   f.UtskriftB.PerformClick() : Ui.Pump()
+                   Assert.Equal("Xtraprodukt", Db.Scalar("Recept1", "SELECT Produktnamn FROM OmtappningsOrder WHERE OmtappningsID = ?", id))
                End Sub)
     End Sub
 
