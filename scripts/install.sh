@@ -2,7 +2,7 @@
 # Installs the Debian packages that VREC needs to build, run and test here (skips what is installed).
 set -e
 pkgs="mono-devel libmono-system-windows-forms4.0-cil libmono-system-data4.0-cil libmono-system-xml-linq4.0-cil
- xvfb xauth x11-apps xdotool imagemagick unixodbc odbc-mariadb mariadb-server cups cups-bsd printer-driver-cups-pdf poppler-utils
+ xvfb xauth x11-apps x11-utils openbox xdotool imagemagick unixodbc odbc-mariadb mariadb-server cups cups-bsd printer-driver-cups-pdf poppler-utils
  python3-pyftpdlib locales"
 missing=""
 for p in $pkgs; do

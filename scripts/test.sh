@@ -4,6 +4,8 @@
 set -e
 cd "$(dirname "$0")/.."
 bash scripts/install.sh
+# The tests' own display (:98, no window manager), apart from the start command's.
+vrec_display=:98
 . scripts/env.sh
 dotnet build tests/Tests.vbproj -nologo -v q -clp:ErrorsOnly
 cp stubs/DradariaMeny/bin/Debug/net48/DradariaMeny.exe tests/bin/Debug/net48/

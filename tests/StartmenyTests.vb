@@ -63,6 +63,54 @@ Public Class StartmenyTests
                End Sub)
     End Sub
 
+    ''' <summary>The X windows of that name (a pattern), as xdotool lists them.</summary>
+    Private Shared Function Fonster(namn As String) As String()
+        Dim p As Process = Process.Start(New ProcessStartInfo("xdotool", "search --name """ & namn & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim lista As String = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Return lista.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+    End Function
+
+    ''' <summary>A window of that name that was not among fore, waiting up to 30 seconds for it.</summary>
+    Private Shared Function NyttFonster(namn As String, fore As String()) As String
+        For i As Integer = 1 To 150
+            Dim nytt As String = Fonster(namn).Except(fore).FirstOrDefault()
+            If nytt IsNot Nothing Then Return nytt
+            Thread.Sleep(200)
+        Next
+        Throw New TimeoutException(namn)
+    End Function
+
+    Private Shared Sub Xdotool(argument As String)
+        Process.Start(New ProcessStartInfo("xdotool", argument) With {.UseShellExecute = False}).WaitForExit()
+    End Sub
+
+    Private Shared Function StartaProgrammet() As Process
+        Dim mapp As String = AppDomain.CurrentDomain.BaseDirectory
+        Return Process.Start(New ProcessStartInfo("mono", Path.Combine(mapp, "VREC.exe")) With {.UseShellExecute = False, .WorkingDirectory = mapp})
+    End Function
+
+    <Fact>
+    Public Sub SparadInstallningVisasVidNastaStart()
+        ' The program as its own process under its own .config, started twice as the user does;
+        ' its windows are told from the tests' own by being new.
+        Dim sparade As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "VREC")
+        If Directory.Exists(sparade) Then Directory.Delete(sparade, True)
+        Dim fore As String() = Fonster(".")
+        Dim program As Process = StartaProgrammet()
+        Try
+            Xdotool("mousemove --window " & NyttFonster("^VREC - Startmeny$", fore) & " 20 20 click 1")
+            Xdotool("mousemove --window " & NyttFonster("^KlientID$", fore) & " 200 8 click 1 key ctrl+a type 7")
+            Xdotool("mousemove --window " & NyttFonster("^Spara$", fore) & " 5 5 click 1 sleep 1")
+            program.Kill() : program.WaitForExit()
+            program = StartaProgrammet()
+            NyttFonster("^KlientID:7$", fore)
+        Finally
+            program.Kill()
+            If Directory.Exists(sparade) Then Directory.Delete(sparade, True)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AvslutaStartarMenyprogrammetOchAvslutar()
         Ui.Run(Sub()
