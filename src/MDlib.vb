@@ -1,4 +1,5 @@
 Imports System.Data.Odbc
+Imports System.Drawing.Printing
 
 ''' <summary>
 ''' Shared globals and helpers of VREC: the local settings copied in at start, the recipe and
@@ -156,4 +157,33 @@ Module MDlib
             Return nullhantering(fraga.ExecuteScalar(), "S")
         End Using
     End Function
+
+    ''' <summary>
+    ''' For Mono, first on each page that VREC prints; nothing on Windows. Mono's printer graphics
+    ''' take the page's hundredths of an inch as points, so a printed page is drawn at 72/100 to
+    ''' come out whole. Mono's print preview only writes "do print here" for its print button, so
+    ''' the preview showing the document gets a print button that prints it.
+    ''' </summary>
+    Public Sub monosida(ByVal sender As Object, ByVal e As PrintPageEventArgs)
+        If Type.GetType("Mono.Runtime") Is Nothing Then Return
+        Dim dokument As PrintDocument = sender
+        If Not dokument.PrintController.IsPreview Then
+            e.Graphics.ScaleTransform(0.72F, 0.72F)
+            Return
+        End If
+        For Each dialog As PrintPreviewDialog In Application.OpenForms.OfType(Of PrintPreviewDialog)().Where(Function(d) d.Document Is dokument)
+            Dim verktyg As ToolBar = dialog.Controls.OfType(Of ToolBar)().First()
+            RemoveHandler verktyg.ButtonClick, AddressOf skrivknapp
+            AddHandler verktyg.ButtonClick, AddressOf skrivknapp
+        Next
+    End Sub
+
+    ''' <summary>The preview's print button (its first): the previewed document to the printer, with Mono's own print controller.</summary>
+    Private Sub skrivknapp(ByVal sender As Object, ByVal e As ToolBarButtonClickEventArgs)
+        Dim verktyg As ToolBar = sender
+        If e.Button IsNot verktyg.Buttons(0) Then Return
+        Dim dokument As PrintDocument = CType(verktyg.Parent, PrintPreviewDialog).Document
+        dokument.PrintController = New StandardPrintController()
+        dokument.Print()
+    End Sub
 End Module

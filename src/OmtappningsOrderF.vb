@@ -59,6 +59,7 @@ Public Class OmtappningsOrderF
         ReceptkodCB.Text = "Välj receptkod"
     End Sub
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        monosida(sender, e)
 
         Dim boxFont As New Font("Arial", 12, FontStyle.Regular)
         Dim topMargin As Integer = e.MarginBounds.Top

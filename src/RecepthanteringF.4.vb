@@ -2,6 +2,7 @@ Partial Public Class RecepthanteringF
     Inherits System.Windows.Forms.Form
 
     Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
+        monosida(sender, e)
         Dim printFont As New Font("Arial", 12, FontStyle.Regular)
         Dim toppos As Integer
         Dim p1, p2 As Point

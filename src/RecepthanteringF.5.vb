@@ -12,6 +12,7 @@ Partial Class RecepthanteringF
     ''' page, and ingreceptnr carries the last printed recipe number from one page to the next.
     ''' </summary>
     Private Sub PrintDocument3_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument3.PrintPage
+        monosida(sender, e)
 
         Dim arialFont As New Font("Arial", 12, FontStyle.Regular)
         Dim y As Integer

@@ -25,6 +25,7 @@ Public Class Testform
     ''' page is printed.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        monosida(sender, e)
         Dim Penn As New SolidBrush(Drawing.Color.Black)
 
         Dim Fontsm As New Drawing.Font("Times New Roman", 10, FontStyle.Bold)

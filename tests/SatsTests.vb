@@ -72,8 +72,17 @@ Public Class SatsTests
                        Handling.Tangent(f.SatsViktTB, Keys.Enter)
                        f.LagerUppCB.Checked = lager
                        Dim nr As String = f.NastasatsnrL.Text
+                       ' Once printed with the preview's print button.
+                       Ui.SkrivUtForhandsvisning = lager
+                       Dim fore = Pdf.Filer()
                        f.Spara.PerformClick() : Ui.Pump()
                        Assert.Same(f.PrintDocument2, Ui.Forhandsvisningar.Last())
+                       If lager Then
+                           Dim text As String = Pdf.NyText(fore)
+                           Assert.Contains("Batch nr: " & nr, text)
+                           Assert.Matches("60,000 +Bas vit", text)
+                           Assert.Contains("Receptkod: " & kod, text)
+                       End If
                        Assert.Contains("Godkänns utskriften ?", Ui.Meddelanden)
                        Assert.Equal(2, CInt(Db.Scalar("Recept1", "SELECT COUNT(*) FROM Satsark WHERE Satsnr = ? AND Receptnr = ?", nr, kod)))
                        Assert.Equal(60.0, CDbl(Db.Scalar("Recept1", "SELECT Satsvikt FROM Satsark WHERE Satsnr = ? AND Prodnr = '1001'", nr)))

@@ -15,6 +15,8 @@ Public Module Ui
     ''' <summary>The texts of the message boxes shown, and the documents of the previews shown.</summary>
     Public ReadOnly Meddelanden As New List(Of String)
     Public ReadOnly Forhandsvisningar As New List(Of Printing.PrintDocument)
+    ''' <summary>Whether a preview shown is printed with its print button, rather than closed.</summary>
+    Public SkrivUtForhandsvisning As Boolean
     Private ReadOnly jobb As New BlockingCollection(Of Action)
     Private svarare As System.Windows.Forms.Timer
     Private ReadOnly trad As Thread = StartaTrad()
@@ -41,7 +43,7 @@ Public Module Ui
         Dim klar As New ManualResetEventSlim()
         jobb.Add(Sub()
                      Try
-                         Svar.Clear() : Meddelanden.Clear() : Forhandsvisningar.Clear()
+                         Svar.Clear() : Meddelanden.Clear() : Forhandsvisningar.Clear() : SkrivUtForhandsvisning = False
                          Starta()
                          steg()
                      Catch ex As Exception
@@ -68,6 +70,11 @@ Public Module Ui
             ElseIf TypeOf f Is PrintPreviewDialog Then
                 Forhandsvisningar.Add(CType(f, PrintPreviewDialog).Document)
                 f.Controls.OfType(Of PrintPreviewControl)().First().Refresh()
+                If SkrivUtForhandsvisning Then
+                    Dim verktyg As ToolBar = f.Controls.OfType(Of ToolBar)().First()
+                    GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                        Invoke(verktyg, {New ToolBarButtonClickEventArgs(verktyg.Buttons(0))})
+                End If
                 f.Close()
             End If
         Next
