@@ -40,6 +40,9 @@ Module MDlib
     Public BlackFont As Brush = Brushes.Black
     Public blackPen As New Pen(Color.Black, 1)
 
+    ''' <summary>Whether VREC runs under Mono, whose Windows Forms it adapts to in places.</summary>
+    Public ReadOnly undermono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+
     Private senasteStampel As String = ""
     Private stampelLopnr As Integer
 
@@ -165,7 +168,7 @@ Module MDlib
     ''' the preview showing the document gets a print button that prints it.
     ''' </summary>
     Public Sub monosida(ByVal sender As Object, ByVal e As PrintPageEventArgs)
-        If Type.GetType("Mono.Runtime") Is Nothing Then Return
+        If Not undermono Then Return
         Dim dokument As PrintDocument = sender
         If Not dokument.PrintController.IsPreview Then
             e.Graphics.ScaleTransform(0.72F, 0.72F)

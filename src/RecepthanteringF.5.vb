@@ -116,8 +116,8 @@ Partial Class RecepthanteringF
     ''' SendKeys sends the keys to whichever control has focus, so the Focus call has to come first.
     ''' </summary>
     Private Sub ReceptkodCB_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReceptkodCB.Validated
-        ' Once for each recipe chosen, as on Windows: Mono raises Validated again at later focus changes.
-        If Not receptvald Then Exit Sub
+        ' For Mono, which raises Validated again at later focus changes: once for each recipe chosen.
+        If Not receptvald And undermono Then Exit Sub
         receptvald = False
         If SatsRB.Checked = True Then
             SatsViktTB.Focus()
@@ -153,7 +153,7 @@ Partial Class RecepthanteringF
         If ReceptkodCB.SelectedIndex < 0 Then Exit Sub
         Dim kod As String = Split(ReceptkodCB.SelectedItem, " - ")(0)
         ' For Mono, whose drop-down list chooses its item again when it closes at the next click.
-        If kod = RKodTB.Text Then Exit Sub
+        If kod = RKodTB.Text And undermono Then Exit Sub
         Nolla()
         If SatsHisRB.Checked = True Then
             Getsats(kod)
