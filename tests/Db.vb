@@ -28,8 +28,8 @@ Public Module Db
         End Using
     End Function
 
-    ''' <summary>A key of its own for a test's rows, so that runs do not meet.</summary>
+    ''' <summary>A key of its own for a test's rows, so that runs do not meet (the stand-in keeps their rows).</summary>
     Public Function Unik(prefix As String) As String
-        Return prefix & Right(MDlib.gettimestamp(), 9)
+        Return prefix & Right(MDlib.gettimestamp(), 15)
     End Function
 End Module

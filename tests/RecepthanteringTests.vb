@@ -10,6 +10,14 @@ Public Class RecepthanteringTests
         Next
     End Sub
 
+    ''' <summary>A product of its own with 50 in stock, since the tests' batches draw on the sample products' stock.</summary>
+    Friend Shared Function ProduktILager() As String
+        Dim prod As String = Db.Unik("P")
+        Db.Exec("NMny", "INSERT INTO produktreg (prodnummer, prodnamn, produkttyp, bestpunkt) VALUES (?, 'Bas vit', 'RAV', 0)", prod)
+        Db.Exec("NMny", "INSERT INTO LagerLogg (MyTimeStamp, Prodnr, Antal) VALUES (?, ?, 50)", Db.Unik("L"), prod)
+        Return prod
+    End Function
+
     ''' <summary>Opens Recepthantering from Startmeny, as the user does, in the given mode.</summary>
     Friend Shared Function Oppna(lage As Func(Of RecepthanteringF, RadioButton)) As RecepthanteringF
         VREC.My.MyProject.Forms.Startmeny.ReceptHantB.PerformClick()
@@ -30,7 +38,8 @@ Public Class RecepthanteringTests
         Dim kod As String = Db.Unik("RV")
         Dim lag As String = Db.Unik("P")
         Db.Exec("NMny", "INSERT INTO produktreg (prodnummer, prodnamn, produkttyp, bestpunkt) VALUES (?, 'Slut snart', 'RAV', 100)", lag)
-        LaggTillRecept(kod, "Visningsrecept", "Aktiv", "1001", 30, lag, 20)
+        Dim fylld As String = ProduktILager()
+        LaggTillRecept(kod, "Visningsrecept", "Aktiv", fylld, 30, lag, 20)
         Db.Exec("Recept1", "INSERT INTO anmarkning (receptnr, AnmText) VALUES (?, 'Rör om väl')", kod)
         Ui.Run(Sub()
                    Dim f = Oppna(Function(x) x.ReceptRegRB)
@@ -39,7 +48,7 @@ Public Class RecepthanteringTests
                    Assert.Equal("Visningsrecept", f.ReceptnamnTB.Text)
                    Assert.Equal("Rör om väl", f.AnmarkningL.Text)
                    Assert.Equal("Aktiv", f.StatusCB.Text)
-                   Assert.Equal("1001", f.DataGridView1.Item(1, 0).Value)
+                   Assert.Equal(fylld, f.DataGridView1.Item(1, 0).Value)
                    Assert.Equal("Bas vit", f.DataGridView1.Item(2, 0).Value)
                    Assert.Equal(30.0, f.DataGridView1.Item(4, 0).Value)
                    Assert.Equal("", f.DataGridView1.Item(0, 0).Value)
