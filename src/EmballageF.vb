@@ -103,6 +103,7 @@ Public Class EmballageF
     End Sub
 
     Private Sub Spara_Click(sender As Object, e As EventArgs) Handles Spara.Click
+        monospara(DataGridView1)
         ' Kontrollera att det finns data att uppdatera
         If ds.GetChanges IsNot Nothing Then
             ' Uppdatera databasen
@@ -137,6 +138,11 @@ Public Class EmballageF
         ' number.
         DataGridView1.Item(0, DataGridView1.CurrentRow.Index).Value = gettimestamp()
         DataGridView1.Item(1, DataGridView1.CurrentRow.Index).Value = ReceptnrTB.Text
+    End Sub
+
+    Private Sub DataGridView1_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellEnter
+        ' Under Mono the row is added here, not by the grid, so it gets its key columns here too.
+        If mononyrad(DataGridView1, e) Then DataGridView1_UserAddedRow1(sender, Nothing)
     End Sub
 
     Public Sub hamptaemballagetyper()

@@ -189,4 +189,36 @@ Module MDlib
         dokument.PrintController = New StandardPrintController()
         dokument.Print()
     End Sub
+
+    ''' <summary>
+    ''' For Mono, from a register grid's CellEnter; nothing on Windows. Mono's grid adds the row of
+    ''' its new-row line with AddNew and then cancels it, or adds empty ones, as the cursor moves on.
+    ''' So when the cursor enters that line, the row is added to the table here, and the cursor put
+    ''' in it, before Mono's grid does. Returns True when it added a row.
+    ''' </summary>
+    Public Function mononyrad(ByVal grid As DataGridView, ByVal e As DataGridViewCellEventArgs) As Boolean
+        If Not undermono OrElse e.RowIndex <> grid.NewRowIndex Then Return False
+        Dim tabell As DataTable = grid.DataSource.Table
+        grid.AllowUserToAddRows = False
+        tabell.Rows.Add(tabell.NewRow())
+        grid.CurrentCell = grid.Item(e.ColumnIndex, grid.RowCount - 1)
+        grid.AllowUserToAddRows = True
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' For Mono, first in a register's Spara; nothing on Windows. Mono's grid keeps the edit of
+    ''' the row the cursor is in until another row is entered, so it is ended here; rows that
+    ''' mononyrad added and that were left empty are dropped.
+    ''' </summary>
+    Public Sub monospara(ByVal grid As DataGridView)
+        If Not undermono Then Return
+        grid.EndEdit()
+        grid.BindingContext(grid.DataSource).EndCurrentEdit()
+        grid.AllowUserToAddRows = False
+        For Each rad As DataRow In grid.DataSource.Table.Select("", "", DataViewRowState.Added)
+            If rad.ItemArray.All(Function(v) IsDBNull(v)) Then rad.Delete()
+        Next
+        grid.AllowUserToAddRows = True
+    End Sub
 End Module

@@ -96,6 +96,7 @@ Public Class OmtappningsHistorikF
     End Function
 
     Private Sub Spara_Click(sender As Object, e As EventArgs) Handles Spara.Click
+        monospara(DataGridView1)
         If ds.GetChanges IsNot Nothing Then
             dtAdapter.Update(ds.Tables(0))
         End If
@@ -167,6 +168,10 @@ Public Class OmtappningsHistorikF
 
     Private Sub DataGridView1_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
 
+    End Sub
+
+    Private Sub DataGridView1_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellEnter
+        mononyrad(DataGridView1, e)
     End Sub
     Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         'Determine which column was clicked

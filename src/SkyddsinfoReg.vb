@@ -89,6 +89,7 @@ Public Class SkyddsinfoReg
     ''' them unchanged so they are not sent again.
     ''' </summary>
     Private Sub Spara_Click(sender As System.Object, e As System.EventArgs) Handles Spara.Click
+        monospara(DataGridView1)
 
         If ds.GetChanges IsNot Nothing Then
             'Update the database using the data in the DataSet.
@@ -106,5 +107,9 @@ Public Class SkyddsinfoReg
 
     Private Sub DataGridView1_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
 
+    End Sub
+
+    Private Sub DataGridView1_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellEnter
+        mononyrad(DataGridView1, e)
     End Sub
 End Class

@@ -76,7 +76,12 @@ Public Class SynonymF
 
     End Sub
 
+    Private Sub DataGridView1_CellEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEnter
+        MDlib.mononyrad(DataGridView1, e)
+    End Sub
+
     Private Sub Spara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Spara.Click
+        MDlib.monospara(DataGridView1)
         Dim changes As DataSet = ds.GetChanges()
         ' GetChanges returns Nothing when nothing was added, edited or deleted.
         If Not (changes Is Nothing) Then
@@ -169,11 +174,13 @@ Public Class SynonymF
         demokod = DataGridView1.Rows.Count
 
         DataGridView1.FirstDisplayedScrollingRowIndex = DataGridView1.RowCount - 1
-        ' Without its new-row line while the row is added: Mono's grid otherwise takes the added
-        ' row of an empty register for one the user added there, and fails.
-        DataGridView1.AllowUserToAddRows = False
-        DataGridView1.DataSource.AddNew()
-        DataGridView1.AllowUserToAddRows = True
+        ' Under Mono the row is made by entering the new-row line (MDlib.mononyrad), as Mono's grid
+        ' fails on a row added with AddNew.
+        If MDlib.undermono Then
+            DataGridView1.CurrentCell = DataGridView1.Item(0, DataGridView1.NewRowIndex)
+        Else
+            DataGridView1.DataSource.AddNew()
+        End If
         ' RowCount includes the grid's empty new-row line, so r - 1 is the row just made by
         ' AddNew. With 5 data rows, RowCount goes from 6 to 7, r is 6 and index 5 is the added
         ' row.

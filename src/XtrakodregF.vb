@@ -69,6 +69,7 @@ Public Class XtrakodregF
 
 
     Private Sub Spara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Spara.Click
+        monospara(DataGridView1)
         ' GetChanges is Nothing when no row changed, which skips the database round trip.
         If Not ds.GetChanges Is Nothing Then
             dtAdapter.Update(ds.Tables(0))
@@ -86,5 +87,9 @@ Public Class XtrakodregF
 
     Private Sub Huvud_Click(sender As Object, e As EventArgs) Handles Huvud.Click
 
+    End Sub
+
+    Private Sub DataGridView1_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellEnter
+        mononyrad(DataGridView1, e)
     End Sub
 End Class

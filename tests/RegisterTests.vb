@@ -52,13 +52,23 @@ Public Class RegisterTests
     End Sub
 
     <Fact>
-    Public Sub XtrakodregF_NyRadSparasOchVisasIgen()
+    Public Sub XtrakodregF_NyRadSkrivenIGridenSparasOchVisasIgen()
         Dim kod As String = Db.Unik("X")
+        ' Only a row of this test's own before, so that the new-row line shows (Mono's grid does
+        ' not scroll to a row).
+        Db.Exec("Recept1", "DELETE FROM XtrakodReg")
+        Db.Exec("Recept1", "INSERT INTO XtrakodReg (XtrakodID, Xtrakodnamn) VALUES (?, '1002')", kod & "A")
         Ui.Run(Sub()
                    Dim f = VREC.My.MyProject.Forms.XtrakodregF
                    f.Show() : Ui.Pump()
-                   CType(f.DataGridView1.DataSource, DataView).Table.Rows.Add(kod, "2001")
-                   f.Spara.PerformClick() : Ui.Pump()
+                   Handling.KlickICell(f.DataGridView1, 0, f.DataGridView1.NewRowIndex)
+                   Handling.Xdo("type " & kod)
+                   Handling.Xdo("key Tab")
+                   Handling.Xdo("type 2001")
+                   Handling.Xdo("key Return")
+                   Handling.MusKlickPa(f.Spara, 10, 10)
+                   Assert.Equal("2001", Db.Scalar("Recept1", "SELECT Xtrakodnamn FROM XtrakodReg WHERE XtrakodID = ?", kod))
+                   Assert.DoesNotContain("|", Handling.Rader(f.DataGridView1))
                    f.Close()
                    f = VREC.My.MyProject.Forms.XtrakodregF
                    f.Show() : Ui.Pump()
@@ -68,21 +78,19 @@ Public Class RegisterTests
     End Sub
 
     <Fact>
-    Public Sub SkyddsinfoReg_AndringSparasOchVisasIgen()
+    Public Sub SkyddsinfoReg_AndringSparasUtanAttRadenLamnas()
         Dim kod As String = Db.Unik("K")
+        ' Only this test's row, so that it shows (Mono's grid does not scroll to a row).
+        Db.Exec("Recept", "DELETE FROM Skyddsinfo")
         Db.Exec("Recept", "INSERT INTO Skyddsinfo (Receptnr, Skyddsblad, Parm) VALUES (?, 'Blad 1', 'F1')", kod)
         Ui.Run(Sub()
                    Dim f = VREC.My.MyProject.Forms.SkyddsinfoReg
                    f.Show() : Ui.Pump()
-                   Dim rad = f.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) Convert.ToString(r.Cells(0).Value) = kod)
-                   rad.Cells(1).Value = "Blad 2"
-                   f.DataGridView1.EndEdit()
-                   CType(rad.DataBoundItem, DataRowView).EndEdit()
-                   f.Spara.PerformClick() : Ui.Pump()
-                   f.Close()
-                   f = VREC.My.MyProject.Forms.SkyddsinfoReg
-                   f.Show() : Ui.Pump()
-                   Assert.Contains(kod & "|Blad 2|F1", Handling.Rader(f.DataGridView1))
+                   Dim rad = f.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) Convert.ToString(r.Cells(0).Value) = kod).Index
+                   Handling.KlickICell(f.DataGridView1, 1, rad)
+                   Handling.Xdo("type Blad2")
+                   Handling.MusKlickPa(f.Spara, 10, 10)
+                   Assert.Equal("Blad2", Db.Scalar("Recept", "SELECT Skyddsblad FROM Skyddsinfo WHERE Receptnr = ?", kod))
                    f.Close()
                End Sub)
     End Sub
@@ -93,6 +101,8 @@ Public Class RegisterTests
         Dim klar As String = Db.Unik("HK")
         Dim gammal As String = Db.Unik("HG")
         Dim idag As String = DateTime.Today.ToString("yyyy-MM-dd")
+        ' Only this test's orders, so that its rows show (Mono's grid does not scroll to a row).
+        Db.Exec("Recept1", "DELETE FROM OmtappningsOrder")
         Db.Exec("Recept1", "INSERT INTO OmtappningsOrder (OmtappningsID, Regdatum, Klardatum, Status) VALUES (?, ?, '', 'Beordrad'), (?, ?, ?, 'Klar'), (?, '2000-05-05', '', 'Beordrad')",
                 beordrad, idag, klar, idag, idag, gammal)
         Ui.Run(Sub()
@@ -115,9 +125,10 @@ Public Class RegisterTests
                    Handling.CellKlick(f.DataGridView1, 3, rad)
                    Assert.Equal("Klar", f.DataGridView1.Item(3, rad).Value)
                    Assert.Equal(idag, f.DataGridView1.Item(2, rad).Value)
+                   ' The status clicked in the row the cursor is in, and saved at once.
                    rad = f.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) Convert.ToString(r.Cells(0).Value) = klar).Index
-                   Handling.CellKlick(f.DataGridView1, 3, rad)
-                   f.Spara.PerformClick() : Ui.Pump()
+                   Handling.KlickICell(f.DataGridView1, 3, rad)
+                   Handling.MusKlickPa(f.Spara, 10, 10)
                    Assert.Equal("Klar", Db.Scalar("Recept1", "SELECT Status FROM OmtappningsOrder WHERE OmtappningsID = ?", beordrad))
                    Assert.Equal(idag, Db.Scalar("Recept1", "SELECT Klardatum FROM OmtappningsOrder WHERE OmtappningsID = ?", beordrad))
                    Assert.Equal("Beordrad", Db.Scalar("Recept1", "SELECT Status FROM OmtappningsOrder WHERE OmtappningsID = ?", klar))
