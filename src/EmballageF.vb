@@ -103,7 +103,7 @@ Public Class EmballageF
     End Sub
 
     Private Sub Spara_Click(sender As Object, e As EventArgs) Handles Spara.Click
-        monospara(DataGridView1)
+        monoradklar(DataGridView1)
         ' Kontrollera att det finns data att uppdatera
         If ds.GetChanges IsNot Nothing Then
             ' Uppdatera databasen

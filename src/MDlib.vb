@@ -207,11 +207,12 @@ Module MDlib
     End Function
 
     ''' <summary>
-    ''' For Mono, first in a register's Spara; nothing on Windows. Mono's grid keeps the edit of
-    ''' the row the cursor is in until another row is entered, so it is ended here; rows that
-    ''' mononyrad added and that were left empty are dropped.
+    ''' For Mono, first in a register's Spara, and where SynonymF reads its grid's rows; nothing on
+    ''' Windows. Mono's grid keeps the edit of the row the cursor is in until another row is
+    ''' entered, so it is ended here; rows that mononyrad added and that were left empty are
+    ''' dropped, as Windows drops a new row left empty.
     ''' </summary>
-    Public Sub monospara(ByVal grid As DataGridView)
+    Public Sub monoradklar(ByVal grid As DataGridView)
         If Not undermono Then Return
         grid.EndEdit()
         grid.BindingContext(grid.DataSource).EndCurrentEdit()

@@ -96,7 +96,7 @@ Public Class OmtappningsHistorikF
     End Function
 
     Private Sub Spara_Click(sender As Object, e As EventArgs) Handles Spara.Click
-        monospara(DataGridView1)
+        monoradklar(DataGridView1)
         If ds.GetChanges IsNot Nothing Then
             dtAdapter.Update(ds.Tables(0))
         End If

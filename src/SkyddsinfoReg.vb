@@ -89,7 +89,7 @@ Public Class SkyddsinfoReg
     ''' them unchanged so they are not sent again.
     ''' </summary>
     Private Sub Spara_Click(sender As System.Object, e As System.EventArgs) Handles Spara.Click
-        monospara(DataGridView1)
+        monoradklar(DataGridView1)
 
         If ds.GetChanges IsNot Nothing Then
             'Update the database using the data in the DataSet.

@@ -81,7 +81,7 @@ Public Class SynonymF
     End Sub
 
     Private Sub Spara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Spara.Click
-        MDlib.monospara(DataGridView1)
+        MDlib.monoradklar(DataGridView1)
         Dim changes As DataSet = ds.GetChanges()
         ' GetChanges returns Nothing when nothing was added, edited or deleted.
         If Not (changes Is Nothing) Then
@@ -135,6 +135,7 @@ Public Class SynonymF
     End Sub
 
     Private Sub RensB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RensB.Click
+        MDlib.monoradklar(DataGridView1)
 
         Dim demokod As String
         Dim i As Integer
@@ -150,6 +151,7 @@ Public Class SynonymF
     End Sub
 
     Private Sub ReceptkodCB_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReceptkodCB.SelectedIndexChanged
+        MDlib.monoradklar(DataGridView1)
         MDlib.Rreceptnr = ReceptkodCB.SelectedItem
         ' InStr gives the 1-based position of " -", and Left keeps that many characters, so "1234
         ' - Bröd - Aktiv" gives 5 and "1234 ", with the trailing space. Text without " -" gives 0

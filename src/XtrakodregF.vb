@@ -69,7 +69,7 @@ Public Class XtrakodregF
 
 
     Private Sub Spara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Spara.Click
-        monospara(DataGridView1)
+        monoradklar(DataGridView1)
         ' GetChanges is Nothing when no row changed, which skips the database round trip.
         If Not ds.GetChanges Is Nothing Then
             dtAdapter.Update(ds.Tables(0))
