@@ -11,15 +11,21 @@ Public Class RegisterTests
     Public Sub SynonymF_ReceptvalLaggerRadSomSparasOchFinnsRedanSags()
         Dim kod As String = Db.Unik("SY")
         LaggTillRecept(kod, "Synonymtest")
+        ' Only this test's rows, so that they show (Mono's grid does not scroll to a row).
+        Db.Exec("Recept1", "DELETE FROM Synonymreg")
         Ui.Run(Sub()
                    Dim f = VREC.My.MyProject.Forms.SynonymF
                    f.Show() : Ui.Pump()
+                   ' The cursor in the new-row line and left, before the recipe is chosen.
+                   Handling.KlickICell(f.DataGridView1, 0, f.DataGridView1.NewRowIndex)
                    Dim post = f.ReceptkodCB.Items.Cast(Of String)().First(Function(s) s.StartsWith(kod & " - "))
                    f.ReceptkodCB.SelectedItem = post : Ui.Pump()
-                   f.DataGridView1.CurrentCell.Value = "2001"
-                   f.BindingContext(f.DataGridView1.DataSource).EndCurrentEdit()
-                   f.Spara.PerformClick() : Ui.Pump()
+                   Handling.KlickICell(f.DataGridView1, 1, f.DataGridView1.CurrentCell.RowIndex)
+                   Handling.Xdo("type 2001")
+                   Handling.Xdo("key Return")
+                   Handling.MusKlickPa(f.Spara, 10, 10)
                    Assert.Equal("2001", Db.Scalar("Recept1", "SELECT Synprodnr FROM Synonymreg WHERE Receptnr = ?", kod))
+                   Assert.DoesNotContain("|", Handling.Rader(f.DataGridView1))
                    f.Close()
 
                    f = VREC.My.MyProject.Forms.SynonymF
