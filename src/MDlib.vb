@@ -163,14 +163,16 @@ Module MDlib
 
     ''' <summary>
     ''' For Mono, first on each page that VREC prints; nothing on Windows. Mono's printer graphics
-    ''' take the page's hundredths of an inch as points, so a printed page is drawn at 72/100 to
-    ''' come out whole. Mono's print preview only writes "do print here" for its print button, so
-    ''' the preview showing the document gets a print button that prints it.
+    ''' draw lines in the page's hundredths of an inch but take DrawString's positions as points, so
+    ''' a printed page is drawn in points at 72/100: lines and text then stand where the code draws
+    ''' them, as in the preview. Mono's print preview only writes "do print here" for its print
+    ''' button, so the preview showing the document gets a print button that prints it.
     ''' </summary>
     Public Sub monosida(ByVal sender As Object, ByVal e As PrintPageEventArgs)
         If Not undermono Then Return
         Dim dokument As PrintDocument = sender
         If Not dokument.PrintController.IsPreview Then
+            e.Graphics.PageUnit = GraphicsUnit.Point
             e.Graphics.ScaleTransform(0.72F, 0.72F)
             Return
         End If

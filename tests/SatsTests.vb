@@ -82,6 +82,9 @@ Public Class SatsTests
                            Assert.Contains("Batch nr: " & nr, text)
                            Assert.Matches("60,000 +Bas vit", text)
                            Assert.Contains("Receptkod: " & kod, text)
+                           ' Lines and text where the code draws them, as in the preview: the table's right border at x=780, "Granskat av:" at x=300.
+                           Assert.True(Pdf.Mork(780, 500) AndAlso Not Pdf.Mork(770, 500))
+                           Assert.InRange(Pdf.OrdX("Granskat"), 215.0, 217.0)
                        End If
                        Assert.Contains("Godkänns utskriften ?", Ui.Meddelanden)
                        Assert.Equal(2, CInt(Db.Scalar("Recept1", "SELECT COUNT(*) FROM Satsark WHERE Satsnr = ? AND Receptnr = ?", nr, kod)))
