@@ -38,12 +38,13 @@ Public Module Pdf
         Return ut.ToArray()
     End Function
 
-    ''' <summary>Whether the last PDF's first page is dark at (x, y) in hundredths of an inch from its corner.</summary>
-    Public Function Mork(x As Integer, y As Integer) As Boolean
+    ''' <summary>The gray values (0 black) of the last PDF's first page along the line y, both in hundredths of an inch from its corner.</summary>
+    Public Function Bildrad(y As Integer) As Byte()
         Dim pgm As Byte() = Kor("pdftoppm", "-r 100 -gray -singlefile {0}")
         Dim rader As String() = Text.Encoding.ASCII.GetString(pgm, 0, 40).Split(ChrW(10))
         Dim huvud As Integer = rader(0).Length + rader(1).Length + rader(2).Length + 3
-        Return pgm(huvud + y * CInt(rader(1).Split(" "c)(0)) + x) < 128
+        Dim bredd As Integer = CInt(rader(1).Split(" "c)(0))
+        Return pgm.Skip(huvud + y * bredd).Take(bredd).ToArray()
     End Function
 
     ''' <summary>Where the word starts on the last PDF's page, in points from its left edge.</summary>

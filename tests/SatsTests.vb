@@ -83,7 +83,8 @@ Public Class SatsTests
                            Assert.Matches("60,000 +Bas vit", text)
                            Assert.Contains("Receptkod: " & kod, text)
                            ' Lines and text where the code draws them, as in the preview: the table's right border at x=780, "Granskat av:" at x=300.
-                           Assert.True(Pdf.Mork(780, 500) AndAlso Not Pdf.Mork(770, 500))
+                           Dim linje As Byte() = Pdf.Bildrad(500)
+                           Assert.True(linje(780) < 128 AndAlso linje(770) >= 128)
                            Assert.InRange(Pdf.OrdX("Granskat"), 215.0, 217.0)
                        End If
                        Assert.Contains("Godkänns utskriften ?", Ui.Meddelanden)
