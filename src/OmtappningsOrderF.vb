@@ -339,7 +339,7 @@ Public Class OmtappningsOrderF
             ' save therefore does not stop the stock booking or the clearing done by nolla.
             On Error Resume Next
             ' For Mono, which raises no Activated when a dialog closes: the boxes are copied as then.
-            OmtappningsOrderF_Activated(Me, EventArgs.Empty)
+            If undermono Then OmtappningsOrderF_Activated(Me, EventArgs.Empty)
             saveomtappningsordern()
             If CDbl(AntalTB.Text) > 0 Then
                 Dim pemballage As String
