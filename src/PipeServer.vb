@@ -35,8 +35,9 @@ Module PipeServer
     Public Sub StopPipeServer()
         If lyssnare Is Nothing OrElse Not lyssnare.IsAlive Then Return
         stoppad = True
-        ' A connection wakes the listener so that it can end.
+        ' A connection wakes the listener so that it can end; it has ended before a new one starts.
         SendRequest("")
+        lyssnare.Join(2000)
     End Sub
 
     ''' <summary>The sending side: a new start hands its request to the running instance.</summary>
