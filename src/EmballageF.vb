@@ -180,7 +180,8 @@ Public Class EmballageF
 
     Private Sub FrEmballageCB_SelectedIndexChanged(sender As Object, e As EventArgs) Handles FrEmballageCB.SelectedIndexChanged
         ' Choosing a packaging type inserts a row at once and reloads the grid. Each selection
-        ' adds a new row.
+        ' adds a new row; edits not yet saved are saved first, so the reload keeps them.
+        Spara_Click(sender, e)
         sparaEMB()
         DataGridView1.DataSource.Table.Rows.Clear()
         DataGridView1.DataSource = CreateDataSet.Tables(0).DefaultView
@@ -248,8 +249,11 @@ Public Class EmballageF
         cmd.Parameters.AddWithValue("mytimestamp", "" & gettimestamp())
         cmd.Parameters.AddWithValue("Receptnr", ReceptnrTB.Text)
         cmd.Parameters.AddWithValue("Emballage", FrEmballageCB.Text)
-        cmd.ExecuteNonQuery()
-        sqlConn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            sqlConn.Close()
+        End Try
 
 
     End Sub

@@ -75,6 +75,7 @@ Public Class OmtappningsOrderF
         ' drawn.
         Dim myImage As Image = Image.FromFile(sokvag & "NMlogo.jpg")
         e.Graphics.DrawImage(myImage, 40, 40)
+        myImage.Dispose()
         ll = 40
         p1 = 40
         Dim lengthy As Integer = 150
@@ -201,9 +202,9 @@ Public Class OmtappningsOrderF
         e.Graphics.DrawString("Antal: " & AntalTB.Text & " stycken ", LargeFontB, BlackFont, 40, 340)
         e.Graphics.DrawString("Utskriven och", OrdFontB, BlackFont, 520, 350)
         e.Graphics.DrawString("granskad av: __________", OrdFontB, BlackFont, 520, 370)
-        ' CDbl throws on an empty or non-numeric weight. The format prints one to three decimals
+        ' An empty or non-numeric weight prints as 0. The format prints one to three decimals
         ' with the current culture's separator: 3 prints as 3.0 and 1.23456 as 1.235.
-        e.Graphics.DrawString("Vikt: " & Format(CDbl(ViktTB.Text), "###0.0##") & " kg  +/-" & ToleransTB.Text & " gram", LargeFontB, BlackFont, 40, 400)
+        e.Graphics.DrawString("Vikt: " & Format(nullhantering(ViktTB.Text, "T"), "###0.0##") & " kg  +/-" & ToleransTB.Text & " gram", LargeFontB, BlackFont, 40, 400)
         e.Graphics.DrawString("Omtappas av: __________", OrdFontB, BlackFont, 520, 460)
 
         ll = 40
@@ -336,11 +337,15 @@ Public Class OmtappningsOrderF
         Result = MessageBox.Show(sMessage, sCaption, MyButtons)
         If Result = DialogResult.OK Then
             ' From here on, a statement that throws is skipped and the next one runs. A failed
-            ' save therefore does not stop the stock booking or the clearing done by nolla.
+            ' save is told and stops here, before the stock booking and the clearing done by nolla.
             On Error Resume Next
             ' For Mono, which raises no Activated when a dialog closes: the boxes are copied as then.
             If undermono Then OmtappningsOrderF_Activated(Me, EventArgs.Empty)
             saveomtappningsordern()
+            If Err.Number <> 0 Then
+                MessageBox.Show("Ordern kunde inte sparas: " & Err.Description, sCaption)
+                Exit Sub
+            End If
             If CDbl(AntalTB.Text) > 0 Then
                 Dim pemballage As String
                 pemballage = EMBTB.Text
@@ -486,6 +491,7 @@ Public Class OmtappningsOrderF
 
             r = r + 1
         Loop
+        con.Close()
         ' The r counter starts at 1, so rr ends up as the row count minus one: 3 rows give 2 and
         ' no rows give -1.
         rr = r - 2
@@ -531,8 +537,8 @@ Public Class OmtappningsOrderF
 
         If reader.HasRows() AndAlso reader.Read() Then
             SynonymTB.Text = nullhantering(reader("Synprodnr"), "S")
-            con.Close()
         End If
+        con.Close()
 
     End Function
 
@@ -656,96 +662,98 @@ Public Class OmtappningsOrderF
         Dim constring As String = "DSN=" & odbcsourcer & "; Database=" & receptdatabas & " ;Uid=vrecuser;Pwd=" & odbclosen
         con = New Odbc.OdbcConnection(constring)
         con.Open()
+        Try
+            ' Removes any row already stored under the ID shown on screen before the insert. Saving
+            ' under an unchanged ID then replaces the row instead of adding a second one.
+            querystr = "DELETE FROM Omtappningsorder "
+            querystr = querystr & " Where OmtappningsID = ? "
+            Dim com As Odbc.OdbcCommand = New Odbc.OdbcCommand(querystr, con)
+            com.Parameters.AddWithValue("@OmtappningsID", CStr(nullhantering(NastaOmtappningsIDl.Text, "S")))
+            com.ExecuteNonQuery()
+            Dim fieldstr As String = ""
+            Dim valstr As String = ""
+            Dim com2 As Odbc.OdbcCommand = New Odbc.OdbcCommand()
+            com2.Connection = con
 
-        ' Removes any row already stored under the ID shown on screen before the insert. Saving
-        ' under an unchanged ID then replaces the row instead of adding a second one.
-        querystr = "DELETE FROM Omtappningsorder "
-        querystr = querystr & " Where OmtappningsID = ? "
-        Dim com As Odbc.OdbcCommand = New Odbc.OdbcCommand(querystr, con)
-        com.Parameters.AddWithValue("@OmtappningsID", CStr(nullhantering(NastaOmtappningsIDl.Text, "S")))
-        com.ExecuteNonQuery()
-        Dim fieldstr As String = ""
-        Dim valstr As String = ""
-        Dim com2 As Odbc.OdbcCommand = New Odbc.OdbcCommand()
-        com2.Connection = con
+            Dim r As Integer = rr
+            ' ODBC parameters are positional. Each AddWithValue below must be added in the same order
+            ' as its ? in valstr. The literal values for Status, Specialvikt and Ejstandardetikett
+            ' take no parameter slot.
+            querystr = "INSERT INTO OmtappningsOrder "
 
-        Dim r As Integer = rr
-        ' ODBC parameters are positional. Each AddWithValue below must be added in the same order
-        ' as its ? in valstr. The literal values for Status, Specialvikt and Ejstandardetikett
-        ' take no parameter slot.
-        querystr = "INSERT INTO OmtappningsOrder "
+            fieldstr = fieldstr & "OmtappningsID,"
+            ' The ID is fetched with "Next" after the DELETE and before its parameter is added. The
+            ' label keeps this value, so the stock log entries written after the save use the same ID
+            ' as the stored order.
+            NastaOmtappningsIDl.Text = getnummer("Next", "Nästa OmtappningsID")
+            valstr = valstr & "?,"
+            com2.Parameters.AddWithValue("@OmtappningsID", CStr(nullhantering(NastaOmtappningsIDl.Text, "S")))
+            fieldstr = fieldstr & "Regdatum,"
+            valstr = valstr & "?,"
+            com2.Parameters.AddWithValue("@Regdatum", CStr(today))
 
-        fieldstr = fieldstr & "OmtappningsID,"
-        ' The ID is fetched with "Next" after the DELETE and before its parameter is added. The
-        ' label keeps this value, so the stock log entries written after the save use the same ID
-        ' as the stored order.
-        NastaOmtappningsIDl.Text = getnummer("Next", "Nästa OmtappningsID")
-        valstr = valstr & "?,"
-        com2.Parameters.AddWithValue("@OmtappningsID", CStr(nullhantering(NastaOmtappningsIDl.Text, "S")))
-        fieldstr = fieldstr & "Regdatum,"
-        valstr = valstr & "?,"
-        com2.Parameters.AddWithValue("@Regdatum", CStr(today))
+            fieldstr = fieldstr & "Status,"
+            valstr = valstr & "'" & "Beordrad" & "',"
+            fieldstr = fieldstr & "Produktkod,"
+            ' pprodnr holds whatever was written to it last: by recipe selection, by
+            ' SynonymTB_TextChanged or by the proposal combo. When it is non-empty it replaces
+            ' Rreceptnr as the stored Produktkod.
+            If Len(pprodnr) > 0 Then
+                Rreceptnr = pprodnr
+            End If
+            valstr = valstr & "?,"
+            com2.Parameters.AddWithValue("@Produktkod", CStr(Rreceptnr))
+            fieldstr = fieldstr & "Produktnamn,"
+            valstr = valstr & "?,"
+            com2.Parameters.AddWithValue("@Produktnamn", CStr(nullhantering(Rreceptnamn, "S")))
 
-        fieldstr = fieldstr & "Status,"
-        valstr = valstr & "'" & "Beordrad" & "',"
-        fieldstr = fieldstr & "Produktkod,"
-        ' pprodnr holds whatever was written to it last: by recipe selection, by
-        ' SynonymTB_TextChanged or by the proposal combo. When it is non-empty it replaces
-        ' Rreceptnr as the stored Produktkod.
-        If Len(pprodnr) > 0 Then
-            Rreceptnr = pprodnr
-        End If
-        valstr = valstr & "?,"
-        com2.Parameters.AddWithValue("@Produktkod", CStr(Rreceptnr))
-        fieldstr = fieldstr & "Produktnamn,"
-        valstr = valstr & "?,"
-        com2.Parameters.AddWithValue("@Produktnamn", CStr(nullhantering(Rreceptnamn, "S")))
+            fieldstr = fieldstr & "Omtappasfran,"
+            valstr = valstr & "?,"
+            com2.Parameters.AddWithValue("@Omtappasfran", CStr(nullhantering(Synnamnl.Text, "S")))
+            fieldstr = fieldstr & "Omtappasfranantal,"
+            valstr = valstr & "?,"
+            com2.Parameters.AddWithValue("@Omtappasfranantal", CStr(nullhantering(AntalTB.Text, "T")))
+            fieldstr = fieldstr & "Omtappasfranvikt,"
+            valstr = valstr & "?,"
+            com2.Parameters.AddWithValue("@Omtappasfranvikt", CStr(kommatillpunkt(nullhantering(ViktTB.Text, "T"))))
 
-        fieldstr = fieldstr & "Omtappasfran,"
-        valstr = valstr & "?,"
-        com2.Parameters.AddWithValue("@Omtappasfran", CStr(nullhantering(Synnamnl.Text, "S")))
-        fieldstr = fieldstr & "Omtappasfranantal,"
-        valstr = valstr & "?,"
-        com2.Parameters.AddWithValue("@Omtappasfranantal", CStr(nullhantering(AntalTB.Text, "T")))
-        fieldstr = fieldstr & "Omtappasfranvikt,"
-        valstr = valstr & "?,"
-        com2.Parameters.AddWithValue("@Omtappasfranvikt", CStr(kommatillpunkt(nullhantering(ViktTB.Text, "T"))))
+            fieldstr = fieldstr & "Specialvikt,"
+            If SpecViktCB.Checked = True Then
+                valstr = valstr & " 1,"
+            Else
+                valstr = valstr & " 0,"
+            End If
 
-        fieldstr = fieldstr & "Specialvikt,"
-        If SpecViktCB.Checked = True Then
-            valstr = valstr & " 1,"
-        Else
-            valstr = valstr & " 0,"
-        End If
+            fieldstr = fieldstr & "Tillemballage,"
+            valstr = valstr & "?,"
+            com2.Parameters.AddWithValue("@Tillemballage", CStr(nullhantering(EMBTB.Text, "S")))
 
-        fieldstr = fieldstr & "Tillemballage,"
-        valstr = valstr & "?,"
-        com2.Parameters.AddWithValue("@Tillemballage", CStr(kommatillpunkt(nullhantering(EMBTB.Text, "S"))))
+            fieldstr = fieldstr & "Ovrigt,"
+            valstr = valstr & "?,"
+            com2.Parameters.AddWithValue("@Ovrigt", CStr(nullhantering(OvrigtTB.Text, "S")))
 
-        fieldstr = fieldstr & "Ovrigt,"
-        valstr = valstr & "?,"
-        com2.Parameters.AddWithValue("@Ovrigt", CStr(nullhantering((kommatillpunkt(OvrigtTB.Text)), "S")))
+            fieldstr = fieldstr & "Ejstandardetikett,"
+            If EjStandardCB.Checked = True Then
+                valstr = valstr & nullhantering("1", "T") & ","
+            Else
+                valstr = valstr & nullhantering("0", "T") & ","
+            End If
+            fieldstr = fieldstr & "Hardare,"
+            valstr = valstr & "?,"
+            com2.Parameters.AddWithValue("@Hardare", CStr(nullhantering(HardareTB.Text, "S")))
 
-        fieldstr = fieldstr & "Ejstandardetikett,"
-        If EjStandardCB.Checked = True Then
-            valstr = valstr & nullhantering("1", "T") & ","
-        Else
-            valstr = valstr & nullhantering("0", "T") & ","
-        End If
-        fieldstr = fieldstr & "Hardare,"
-        valstr = valstr & "?,"
-        com2.Parameters.AddWithValue("@Hardare", CStr(nullhantering(HardareTB.Text, "S")))
+            fieldstr = fieldstr & "Hardarevikt"
+            valstr = valstr & "? "
+            com2.Parameters.AddWithValue("@Hardarevikt", CStr(kommatillpunkt(nullhantering(HViktTB.Text, "T"))))
 
-        fieldstr = fieldstr & "Hardarevikt"
-        valstr = valstr & "? "
-        com2.Parameters.AddWithValue("@Hardarevikt", CStr(kommatillpunkt(nullhantering(HViktTB.Text, "T"))))
+            querystr = querystr & "(" & fieldstr & ") VALUES (" & valstr & ");"
 
-        querystr = querystr & "(" & fieldstr & ") VALUES (" & valstr & ");"
+            com2.CommandText = querystr
+            com2.ExecuteNonQuery()
 
-        com2.CommandText = querystr
-        com2.ExecuteNonQuery()
-
-        con.Close()
+        Finally
+            con.Close()
+        End Try
     End Sub
 
     Private Sub Synnamnl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Synnamnl.Click
@@ -819,8 +827,8 @@ Public Class OmtappningsOrderF
         If reader.HasRows() AndAlso reader.Read() Then
             ' Returns the Xtrakodnamn column, or an empty string when the code has no row.
             getextrakodprodnr = nullhantering(reader("Xtrakodnamn"), "S")
-            con.Close()
         End If
+        con.Close()
 
     End Function
     ''' <summary>

@@ -30,8 +30,9 @@ Partial Public Class RecepthanteringF
 
 
     Sub Hamptainnerecept()
-        ' Any run-time error skips to the next statement instead of stopping the routine, so the
-        ' combo text is still reset to "Välj recept" when the query fails.
+        ' A run-time error skips to the next statement instead of stopping the routine, so the
+        ' combo text is still reset to "Välj recept" when the query fails; the error is then raised
+        ' to the caller.
         On Error Resume Next
         Dim forb As System.Data.Odbc.OdbcConnection
         Dim SqlStr As String
@@ -42,6 +43,7 @@ Partial Public Class RecepthanteringF
 
         forb = New System.Data.Odbc.OdbcConnection("DSN=" & odbcsourcer & "; Database=" & receptdatabas & ";Uid=v2000;Pwd=" & odbclosen)
         forb.Open()
+        Dim fel As Exception = Err.GetException()
 
         ' DISTINCT applies to all three columns, so a recipe number stored with two names or
         ' statuses is listed once per pair.
@@ -52,6 +54,7 @@ Partial Public Class RecepthanteringF
         ' CloseConnection ties the connection to the reader, but forb.Close() at the end closes it
         ' on both the normal path and the empty-result jump.
         Dim dr As OdbcDataReader = rad.ExecuteReader(CommandBehavior.CloseConnection)
+        If fel Is Nothing Then fel = Err.GetException()
         If dr.HasRows = False Then
             ' With no rows the jump bypasses Items.Clear, so the combo keeps whatever items it
             ' held before.
@@ -59,6 +62,8 @@ Partial Public Class RecepthanteringF
         End If
         ReceptkodCB.Items.Clear()
         Do While dr.Read
+            ' A failing Read resumes here, so it ends the loop.
+            If Err.Number <> 0 Then Exit Do
             enr = nullhantering(dr!receptnr, "S")
             enamn = nullhantering(dr!receptnamn, "S")
             estatus = nullhantering(dr!status, "S")
@@ -74,6 +79,11 @@ Partial Public Class RecepthanteringF
 slut:
         ReceptkodCB.Text = "Välj recept"
         forb.Close()
+        If fel Is Nothing Then fel = Err.GetException()
+        If fel IsNot Nothing Then
+            On Error GoTo 0
+            Throw fel
+        End If
 
     End Sub
 

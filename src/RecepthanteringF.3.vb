@@ -83,8 +83,8 @@ Partial Public Class RecepthanteringF
     ''' afterwards.
     ''' </summary>
     Function Getrecept(ByVal receptnr As String)
-        ' Any failing step, such as a missing column or a grid index past the last row, is skipped
-        ' and the next statement runs.
+        ' A failing step, such as a missing column or a grid index past the last row, is skipped
+        ' and the next statement runs. A connection or query that fails is raised to the caller.
         On Error Resume Next
 
         Dim summa(10) As Double
@@ -96,6 +96,7 @@ Partial Public Class RecepthanteringF
         Dim sourcer As String = "DSN=" & odbcsourcer & "; Database=" & receptdatabas & ";" & "Uid=v2000;" & "Pwd=" & odbclosen
         MyOleDbConnection = New Odbc.OdbcConnection(sourcer)
         MyOleDbConnection.Open()
+        Dim fel As Exception = Err.GetException()
 
         selstring = "SELECT * FROM recept "
         selstring = selstring & "Where receptnr = ?"
@@ -107,6 +108,12 @@ Partial Public Class RecepthanteringF
         MyOleDbCommand.Parameters.AddWithValue("?", If(receptnr, ""))
 
         Dim MyOleDbDataReader As Odbc.OdbcDataReader = MyOleDbCommand.ExecuteReader(CommandBehavior.CloseConnection)
+        If fel Is Nothing Then fel = Err.GetException()
+        If fel IsNot Nothing Then
+            MyOleDbConnection.Close()
+            On Error GoTo 0
+            Throw fel
+        End If
         ' rad is 1-based, while grid indexes are rad - 1.
         rad = 1
 
@@ -147,6 +154,7 @@ Partial Public Class RecepthanteringF
                     If ReceptRegRB.Checked = True Then
 
                     Else
+                        MyOleDbConnection.Close()
                         Exit Function
                     End If
                 End If
@@ -215,7 +223,7 @@ Partial Public Class RecepthanteringF
 
     ''' <summary>
     ''' Replaces the whole recipe: every Produktion row for the code in RKodTB is deleted, then each
-    ''' non-empty grid row from index 0 to 17 is inserted again.
+    ''' non-empty grid row from index 0 to 18 is inserted again.
     ''' </summary>
     Function Saverecept(recnr As String)
         Saverecept = "Yes"
@@ -239,7 +247,8 @@ Partial Public Class RecepthanteringF
         Dim i As Integer
         i = 0
 
-        Do Until i = 18
+        ' Rows 0 to 18, as the totals take them, as far as the grid has rows.
+        Do Until i = 19 Or i = DataGridView1.RowCount
             Rprodnr = nullhantering(DataGridView1.Rows(i).Cells(1).Value, "S")
             Rprodnamn = DataGridView1.Rows(i).Cells(2).Value
             Rextratext = DataGridView1.Rows(i).Cells(3).Value
@@ -379,7 +388,8 @@ Partial Public Class RecepthanteringF
         totreceptvikt = nullhantering(ReceptViktTB.Text, "T")
 
         i = 0
-        Do Until i = 19
+        ' An empty or zero recipe total gives no factor, and the rows are left as they are.
+        Do Until i = 19 Or totreceptvikt = 0
 
             ' Rows whose scaled weight is zero keep their current column 5 value.
             If DataGridView1.Rows(i).Cells(4).Value * (totalsatsvikt / totreceptvikt) <> 0 Then
@@ -471,7 +481,7 @@ Partial Public Class RecepthanteringF
         Dim i As Integer
         Dim ny_radvikt As Double
 
-        totreceptvikt = ReceptViktTB.Text
+        totreceptvikt = nullhantering(ReceptViktTB.Text, "T")
 
         aviktrad = nullhantering(DataGridView1.Rows(r - 1).Cells(6).Value, "T")
 
@@ -479,7 +489,8 @@ Partial Public Class RecepthanteringF
         ny_radvikt = 0
         On Error Resume Next
         i = 0
-        Do Until i = 19
+        ' A row without a recipe weight gives no factor, and the rows are left as they are.
+        Do Until i = 19 Or myc0 = 0
             ny_radvikt = DataGridView1.Rows(i).Cells(4).Value * (aviktrad / myc0)
             If ny_radvikt <> 0 Then
                 DataGridView1.Rows(i).Cells(5).Value = ny_radvikt
@@ -614,9 +625,10 @@ Partial Public Class RecepthanteringF
         Dim i As Integer
 
         totalsatsvikt = 100
-        totreceptvikt = ReceptViktTB.Text
+        totreceptvikt = nullhantering(ReceptViktTB.Text, "T")
         i = 0
-        Do Until i = 19
+        ' An empty or zero recipe total gives no factor, and the rows are left as they are.
+        Do Until i = 19 Or totreceptvikt = 0
 
             If DataGridView1.Rows(i).Cells(4).Value * (totalsatsvikt / totreceptvikt) <> 0 Then
                 DataGridView1.Rows(i).Cells(4).Value = DataGridView1.Rows(i).Cells(4).Value * (totalsatsvikt / totreceptvikt)

@@ -435,7 +435,7 @@ Partial Public Class RecepthanteringF
 
 
     Private Sub Embvikt1tb_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Embvikt1tb.LostFocus
-        SatsViktTB.Text = nullhantering(EmbAntal1TB.Text, "T") * nullhantering(Embvikt1tb.Text, "T")
+        SatsViktTB.Text = nullhantering(EmbAntal1TB.Text, "T") * nullhantering(Embvikt1tb.Text, "T") + nullhantering(EMB2SumL.Text, "T")
         EMB1SumL.Text = nullhantering(EmbAntal1TB.Text, "T") * nullhantering(Embvikt1tb.Text, "T")
         EMBTotL.Text = nullhantering(EMB1SumL.Text, "T") + nullhantering(EMB2SumL.Text, "T")
         Call OmrakningFromRecept()
@@ -627,8 +627,7 @@ Partial Public Class RecepthanteringF
 
         command = New Odbc.OdbcCommand(sqlquery, mysqlconn)
         command.Parameters.AddWithValue("receptnr", rnr & "")
-        ' The remark text passes through kommatillpunkt before it is stored.
-        command.Parameters.AddWithValue("AnmText", kommatillpunkt(nullhantering(AnmarkningL.Text, "S")) & "")
+        command.Parameters.AddWithValue("AnmText", nullhantering(AnmarkningL.Text, "S") & "")
         command.ExecuteNonQuery()
         mysqlconn.Close()
         resultat = "YES"

@@ -98,6 +98,7 @@ Partial Class RecepthanteringF
                 pagenr = pagenr + 1
                 topMargin = 100
                 newpage = newpage + 1
+                reader.Close()
                 Exit Sub
             End If
         Loop
@@ -105,6 +106,7 @@ Partial Class RecepthanteringF
         ' Cleared once all rows are printed so the next print job does not continue from this
         ' job's position.
         ingreceptnr = ""
+        reader.Close()
 
 
     End Sub
@@ -268,8 +270,8 @@ Partial Class RecepthanteringF
 
     End Function
     ''' <summary>
-    ''' Returns "Ja" if at least one production row exists for rn, otherwise "Nej". Because of On
-    ''' Error Resume Next, a connection or query error also gives "Nej".
+    ''' Returns "Ja" if at least one production row exists for rn, otherwise "Nej". A connection or
+    ''' query error is raised to the caller.
     ''' </summary>
     Function Kollaomreceptfinns(rn As String)
         Kollaomreceptfinns = "Nej"
@@ -290,6 +292,7 @@ Partial Class RecepthanteringF
 
         odbcConnection = New OdbcConnection(connStr)
         odbcConnection.Open()
+        Dim fel As Exception = Err.GetException()
 
         cmdStr = "SELECT * FROM recept "
         cmdStr &= "Where receptnr = ?"
@@ -298,6 +301,12 @@ Partial Class RecepthanteringF
         Dim exceptionCmd As New OdbcCommand(cmdStr, odbcConnection)
         exceptionCmd.Parameters.AddWithValue("@receptnr", rn)
         reader = exceptionCmd.ExecuteReader(CommandBehavior.CloseConnection)
+        If fel Is Nothing Then fel = Err.GetException()
+        If fel IsNot Nothing Then
+            odbcConnection.Close()
+            On Error GoTo 0
+            Throw fel
+        End If
 
         kgrec = 1
         While reader.Read

@@ -95,7 +95,9 @@ Public Class Startmeny
     End Function
 
     Sub uppdateramenyprogram()
-        On Error Resume Next
+        ' A failed download is told as such; a server, login or file that fails does so before the
+        ' menu program is opened for writing.
+        On Error GoTo fel
         Dim sMyURL As String = "ftp://ftp.vendor.example/vendor.example/downloads/DradariaMeny.exe"
         Dim sDownloadPath As String = sokvag & "\DradariaMeny.exe"
 
@@ -130,7 +132,9 @@ Public Class Startmeny
         End Using
 
         MessageBox.Show("Meny uppdateringen utfört!")
-
+        Exit Sub
+fel:
+        MessageBox.Show("Meny uppdateringen misslyckades: " & Err.Description)
     End Sub
 
     Private Sub OmtappningsB_Click(sender As Object, e As EventArgs)

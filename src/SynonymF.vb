@@ -226,6 +226,7 @@ Public Class SynonymF
         Dim kmd As OdbcCommand
 
         anslutning.Open()
+        Dim fel As Exception = Err.GetException()
 
         strSQL = "SELECT * FROM recept "
         strSQL = strSQL & "Where receptnr = ?"
@@ -237,6 +238,13 @@ Public Class SynonymF
         kmd.Parameters.AddWithValue("receptnr", If(receptnr, ""))
 
         Dim myreader As Odbc.OdbcDataReader = kmd.ExecuteReader(CommandBehavior.CloseConnection)
+        ' A connection or query that fails is raised to the caller, not taken for a missing recipe.
+        If fel Is Nothing Then fel = Err.GetException()
+        If fel IsNot Nothing Then
+            anslutning.Close()
+            On Error GoTo 0
+            Throw fel
+        End If
         getrecept = "FinnsEj"
         While myreader.Read()
 

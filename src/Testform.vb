@@ -39,6 +39,11 @@ Public Class Testform
 
         e.Graphics.DrawString("Small font Bold", Fontsm, Penn, 200, 150)
         e.Graphics.DrawString("Small font Regular", Fontsmi, Penn, 200, 200)
+        Penn.Dispose()
+        Fontsm.Dispose()
+        Fontsmi.Dispose()
+        Fontbig.Dispose()
+        Fontbigi.Dispose()
     End Sub
 
 

@@ -28,6 +28,12 @@ Public Module Db
         End Using
     End Function
 
+    ''' <summary>The connections open to the stand-in database, a while after the last one closed.</summary>
+    Public Function Forbindelser() As Integer
+        Threading.Thread.Sleep(500)
+        Return CInt(Scalar("Recept1", "SELECT COUNT(*) FROM information_schema.PROCESSLIST"))
+    End Function
+
     ''' <summary>A key of its own for a test's rows, so that runs do not meet (the stand-in keeps their rows).</summary>
     Public Function Unik(prefix As String) As String
         Return prefix & Right(MDlib.gettimestamp(), 15)

@@ -31,6 +31,20 @@ Public Class OmtappningTests
                    f.Labeltb.Text = "R1"
                    f.FG1CB.Checked = True
                    Dim id As String = f.NastaOmtappningsIDl.Text
+                   Dim bokat = Function() CInt(Db.Scalar("NMny", "SELECT COUNT(*) FROM LagerLogg WHERE Id = ?", "S_Omtapp" & id))
+
+                   ' An order that cannot be stored is told, books nothing and stays on the form.
+                   Db.Exec("Recept1", "RENAME TABLE OmtappningsOrder TO OmtappningsOrder_borta")
+                   Try
+                       f.UtskriftB.PerformClick() : Ui.Pump()
+                   Finally
+                       Db.Exec("Recept1", "RENAME TABLE OmtappningsOrder_borta TO OmtappningsOrder")
+                   End Try
+                   Assert.Contains(Ui.Meddelanden, Function(m) m.StartsWith("Ordern kunde inte sparas"))
+                   Assert.Equal(0, bokat())
+                   Assert.Equal("1 l plåtburk", f.EMBTB.Text)
+                   Ui.Forhandsvisningar.Clear()
+
                    f.UtskriftB.PerformClick() : Ui.Pump()
                    Assert.Same(f.PrintDocument1, Assert.Single(Ui.Forhandsvisningar))
                    Assert.Equal("Beordrad", Db.Scalar("Recept1", "SELECT Status FROM OmtappningsOrder WHERE OmtappningsID = ?", id))
@@ -79,6 +93,13 @@ Public Class OmtappningTests
                    Assert.Contains("Batchnummerkontroll K2:", text)
                    Assert.Contains("Antal: 3", text)
                    Assert.Contains("5 l plåtburk", text)
+
+                   ' A weight left empty prints as 0.
+                   f.ViktTB.Text = ""
+                   fore = Pdf.Filer()
+                   Ui.Svar.Enqueue(DialogResult.Cancel)
+                   f.UtskriftB.PerformClick() : Ui.Pump()
+                   Assert.Contains("Vikt: 0,0 kg", Pdf.NyText(fore))
                End Sub)
     End Sub
 
@@ -138,15 +159,23 @@ Public Class OmtappningTests
                    Dim rad = emb.DataGridView1.Rows.Cast(Of DataGridViewRow)().Single(Function(r) Not r.IsNewRow)
                    rad.Cells(3).Value = "Röd 5 l"
                    rad.Cells(4).Value = 5.5
+                   CType(rad.DataBoundItem, DataRowView).EndEdit()
+                   ' Another packaging type added keeps the edits not yet saved.
+                   emb.FrEmballageCB.SelectedItem = "1 l plåtburk" : Ui.Pump()
+                   Dim vikt = Function() CDbl(Db.Scalar("Recept1", "SELECT Vikt FROM produktemb WHERE Receptnr = ? AND Emballage = '5 l plåtburk'", kod))
+                   Assert.Equal(5.5, vikt())
+                   rad = emb.DataGridView1.Rows.Cast(Of DataGridViewRow)().Single(Function(r) Convert.ToString(r.Cells(2).Value) = "5 l plåtburk")
+                   Assert.Equal(5.5, CDbl(rad.Cells(4).Value))
+                   rad.Cells(4).Value = 6.5
                    rad.Cells(7).Value = "R5"
                    CType(rad.DataBoundItem, DataRowView).EndEdit()
                    emb.Spara.PerformClick() : Ui.Pump()
-                   Assert.Equal(5.5, CDbl(Db.Scalar("Recept1", "SELECT Vikt FROM produktemb WHERE Receptnr = ?", kod)))
+                   Assert.Equal(6.5, vikt())
                    Handling.CellKlick(emb.DataGridView1, 2, rad.Index)
                    Assert.False(emb.Visible)
                    Assert.Equal("5 l plåtburk", f.EMBTB.Text)
                    Assert.Equal("Röd 5 l", f.ExtratextL.Text)
-                   Assert.Equal("5,5", f.ViktTB.Text)
+                   Assert.Equal("6,5", f.ViktTB.Text)
                    Assert.Equal("R5", f.Labeltb.Text)
                End Sub)
     End Sub

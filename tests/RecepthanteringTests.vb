@@ -1,3 +1,4 @@
+Imports System.Threading
 Imports VREC
 
 Public Class RecepthanteringTests
@@ -33,6 +34,23 @@ Public Class RecepthanteringTests
         Ui.Pump()
     End Sub
 
+    ''' <summary>Runs a step that must end within ten seconds; one that hangs is stopped, and fails.</summary>
+    Private Shared Sub InomTid(steg As Action)
+        Dim trad As Thread = Thread.CurrentThread
+        Dim hangde As Boolean = False
+        Using vakt As New Timer(Sub()
+                                    hangde = True
+                                    trad.Abort()
+                                End Sub, Nothing, 10000, Timeout.Infinite)
+            Try
+                steg()
+            Catch ex As ThreadAbortException
+                Thread.ResetAbort()
+            End Try
+        End Using
+        Assert.False(hangde, "The step hung")
+    End Sub
+
     <Fact>
     Public Sub ValtReceptVisarRaderAnmarkningOchObs()
         Dim kod As String = Db.Unik("RV")
@@ -55,6 +73,14 @@ Public Class RecepthanteringTests
                    Assert.Equal(lag, f.DataGridView1.Item(1, 1).Value)
                    Assert.Equal("OBS", f.DataGridView1.Item(0, 1).Value)
                    Assert.Equal("50,000", f.ReceptViktTB.Text)
+
+                   ' A recipe database that cannot be reached is raised, not hung on.
+                   MDlib.receptdatabas = "Saknas"
+                   Try
+                       Assert.ThrowsAny(Of Odbc.OdbcException)(Sub() InomTid(Sub() f.Getrecept(kod)))
+                   Finally
+                       MDlib.receptdatabas = "Recept1"
+                   End Try
                End Sub)
     End Sub
 
@@ -102,9 +128,12 @@ Public Class RecepthanteringTests
                    f.InfogB.PerformClick()
                    Assert.Equal("", Convert.ToString(f.DataGridView1.Item(1, 1).Value))
                    Assert.Equal("1002", f.DataGridView1.Item(1, 2).Value)
+                   ' The last row that the totals take, index 18, is saved too.
+                   f.DataGridView1.Item(1, 18).Value = "1004"
+                   f.DataGridView1.Item(4, 18).Value = "5"
                    f.AnmarkningL.Text = "Ny anmärkning"
                    f.SparaReceptB.PerformClick() : Ui.Pump()
-                   Assert.Equal(2, antal())
+                   Assert.Equal(3, antal())
                    Assert.Equal("Ny anmärkning", Db.Scalar("Recept1", "SELECT AnmText FROM anmarkning WHERE receptnr = ?", kod))
                    Assert.Contains(kod & " - Nytt recept - Aktiv", f.ReceptkodCB.Items.Cast(Of String)())
                    Assert.Equal("", f.RKodTB.Text)
@@ -114,13 +143,13 @@ Public Class RecepthanteringTests
                    Ui.Svar.Enqueue(DialogResult.Yes)
                    f.SparaReceptB.PerformClick() : Ui.Pump()
                    Assert.Contains(Ui.Meddelanden, Function(m) m.Contains("ersätta") AndAlso m.Contains(kod))
-                   Assert.Equal(2, antal())
+                   Assert.Equal(3, antal())
                    Assert.Equal(70.0, CDbl(Db.Scalar("Recept1", "SELECT Vikt FROM recept WHERE receptnr = ? AND Prodnr = '1002'", kod)))
 
                    Valj(f, kod)
                    Ui.Svar.Enqueue(DialogResult.Cancel)
                    f.RaderaReceptB.PerformClick() : Ui.Pump()
-                   Assert.Equal(2, antal())
+                   Assert.Equal(3, antal())
                    Valj(f, kod)
                    Ui.Svar.Enqueue(DialogResult.OK)
                    f.RaderaReceptB.PerformClick() : Ui.Pump()
@@ -134,6 +163,9 @@ Public Class RecepthanteringTests
         LaggTillRecept(kod, "Skalrecept", "Aktiv", "1001", 30, "1002", 20)
         Ui.Run(Sub()
                    Dim f = Oppna(Function(x) x.ReceptRegRB)
+                   ' Without a recipe total nothing is scaled.
+                   f.Recept100B.PerformClick()
+                   Assert.Null(f.DataGridView1.Item(4, 0).Value)
                    Valj(f, kod)
                    f.Recept100B.PerformClick()
                    Assert.Equal(60.0, CDbl(f.DataGridView1.Item(4, 0).Value), 6)
@@ -189,7 +221,9 @@ Public Class RecepthanteringTests
 
                    f.EndastAktivCB.Checked = True
                    fore = Pdf.Filer()
+                   Dim forbindelser As Integer = Db.Forbindelser()
                    f.PrintDocument3.Print()
+                   Assert.Equal(forbindelser, Db.Forbindelser())
                    text = Pdf.NyText(fore)
                    Assert.Contains(aktiv, text)
                    Assert.DoesNotContain(vilande, text)

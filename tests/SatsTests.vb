@@ -36,6 +36,10 @@ Public Class SatsTests
                    Handling.Tangent(f.EmbAntal1TB, Keys.Enter)
                    Assert.Equal({60.0, 40.0}, Satsvikter(f))
                    Assert.Equal("100,000", f.SatsviktLL.Text)
+                   ' Leaving the first package's weight takes both packages into the batch weight.
+                   f.EmbAntal2TB.Text = "30"
+                   Handling.Fokusbyte(f.Embvikt1tb)
+                   Assert.Equal({120.0, 80.0}, Satsvikter(f))
                End Sub)
     End Sub
 
@@ -44,10 +48,18 @@ Public Class SatsTests
         Dim kod As String = ReceptMedEmballage("SO")
         Ui.Run(Sub()
                    Dim f = RecepthanteringTests.Oppna(Function(x) x.SatsRB)
+                   ' A wanted weight in column 6 before a recipe is chosen scales nothing.
+                   f.DataGridView1.Item(6, 0).Value = "60"
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Item(6, 1)
+                   Handling.Tangent(f.DataGridView1, Keys.Enter)
+                   Assert.Null(f.DataGridView1.Item(5, 0).Value)
                    RecepthanteringTests.Valj(f, kod)
+                   f.Emb1CB.SelectedIndex = 0
                    f.SatsViktTB.Text = "200"
                    Handling.Tangent(f.SatsViktTB, Keys.Enter)
                    Assert.Equal({120.0, 80.0}, Satsvikter(f))
+                   ' The first package's count follows the batch weight.
+                   Assert.Equal("200", f.EmbAntal1TB.Text)
                    f.ExtraMangdTB.Text = "10"
                    Handling.Tangent(f.ExtraMangdTB, Keys.Enter)
                    Assert.Equal({114.0, 76.0}, Satsvikter(f))

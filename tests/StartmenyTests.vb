@@ -33,7 +33,19 @@ Public Class StartmenyTests
                    If File.Exists(mal) Then File.Delete(mal)
                    OppnaExtra().UppdateraB.PerformClick() : Ui.Pump()
                    Assert.Contains("Meny uppdateringen utfört!", Ui.Meddelanden)
-                   Assert.Equal(File.ReadAllBytes("/var/tmp/vrec-ftp/vendor.example/downloads/DradariaMeny.exe"), File.ReadAllBytes(mal))
+                   Dim server As String = "/var/tmp/vrec-ftp/vendor.example/downloads/DradariaMeny.exe"
+                   Assert.Equal(File.ReadAllBytes(server), File.ReadAllBytes(mal))
+
+                   ' A download that fails leaves the menu program as it was, and says so.
+                   Ui.Meddelanden.Clear()
+                   File.Move(server, server & ".borta")
+                   Try
+                       VREC.My.MyProject.Forms.ExtraF.UppdateraB.PerformClick() : Ui.Pump()
+                   Finally
+                       File.Move(server & ".borta", server)
+                   End Try
+                   Assert.StartsWith("Meny uppdateringen misslyckades", Assert.Single(Ui.Meddelanden))
+                   Assert.Equal(File.ReadAllBytes(server), File.ReadAllBytes(mal))
                End Sub)
     End Sub
 
