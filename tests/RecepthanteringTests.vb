@@ -74,12 +74,13 @@ Public Class RecepthanteringTests
                    Assert.Equal("OBS", f.DataGridView1.Item(0, 1).Value)
                    Assert.Equal("50,000", f.ReceptViktTB.Text)
 
-                   ' A recipe database that cannot be reached is raised, not hung on.
-                   MDlib.receptdatabas = "Saknas"
+                   ' A database that cannot be reached is raised, not hung on.
+                   Dim dsn As String = MDlib.odbcsourcer
+                   MDlib.odbcsourcer = "Saknas"
                    Try
                        Assert.ThrowsAny(Of Odbc.OdbcException)(Sub() InomTid(Sub() f.Getrecept(kod)))
                    Finally
-                       MDlib.receptdatabas = "Recept1"
+                       MDlib.odbcsourcer = dsn
                    End Try
                End Sub)
     End Sub
