@@ -123,7 +123,8 @@ Public Class EmballageF
     Private Sub ReceptnrTB_KeyUp(sender As Object, e As KeyEventArgs) Handles ReceptnrTB.KeyUp
         If e.KeyCode = Keys.Enter Then
             ' Receptnr has already been updated by TextChanged, so the reload uses the typed
-            ' recipe number.
+            ' recipe number; edits not yet saved are saved first, so they are not lost.
+            Spara_Click(sender, e)
             DataGridView1.DataSource.Table.Rows.Clear()
             DataGridView1.DataSource = CreateDataSet.Tables(0).DefaultView
         End If

@@ -163,19 +163,27 @@ Public Class OmtappningTests
                    ' Another packaging type added keeps the edits not yet saved.
                    emb.FrEmballageCB.SelectedItem = "1 l plåtburk" : Ui.Pump()
                    Dim vikt = Function() CDbl(Db.Scalar("Recept1", "SELECT Vikt FROM produktemb WHERE Receptnr = ? AND Emballage = '5 l plåtburk'", kod))
+                   Dim rad5 = Function() emb.DataGridView1.Rows.Cast(Of DataGridViewRow)().Single(Function(r) Convert.ToString(r.Cells(2).Value) = "5 l plåtburk")
                    Assert.Equal(5.5, vikt())
-                   rad = emb.DataGridView1.Rows.Cast(Of DataGridViewRow)().Single(Function(r) Convert.ToString(r.Cells(2).Value) = "5 l plåtburk")
+                   rad = rad5()
                    Assert.Equal(5.5, CDbl(rad.Cells(4).Value))
                    rad.Cells(4).Value = 6.5
                    rad.Cells(7).Value = "R5"
                    CType(rad.DataBoundItem, DataRowView).EndEdit()
                    emb.Spara.PerformClick() : Ui.Pump()
                    Assert.Equal(6.5, vikt())
+                   ' So does the recipe reloaded with Enter.
+                   rad = rad5()
+                   rad.Cells(4).Value = 7.5
+                   CType(rad.DataBoundItem, DataRowView).EndEdit()
+                   Handling.Tangent(emb.ReceptnrTB, Keys.Enter)
+                   Assert.Equal(7.5, vikt())
+                   rad = rad5()
                    Handling.CellKlick(emb.DataGridView1, 2, rad.Index)
                    Assert.False(emb.Visible)
                    Assert.Equal("5 l plåtburk", f.EMBTB.Text)
                    Assert.Equal("Röd 5 l", f.ExtratextL.Text)
-                   Assert.Equal("6,5", f.ViktTB.Text)
+                   Assert.Equal("7,5", f.ViktTB.Text)
                    Assert.Equal("R5", f.Labeltb.Text)
                End Sub)
     End Sub
