@@ -224,7 +224,8 @@ Public Class RecepthanteringTests
                    fore = Pdf.Filer()
                    Dim forbindelser As Integer = Db.Forbindelser()
                    f.PrintDocument3.Print()
-                   Assert.Equal(forbindelser, Db.Forbindelser())
+                   ' No connection is left open by the page (one left earlier may close meanwhile).
+                   Assert.InRange(Db.Forbindelser(), 0, forbindelser)
                    text = Pdf.NyText(fore)
                    Assert.Contains(aktiv, text)
                    Assert.DoesNotContain(vilande, text)
