@@ -33,11 +33,11 @@ Public Class EmballageF
         ' produktemb.
         DataGridView1.DataSource = CreateDataSet.Tables(0).DefaultView
         ' Sätt relevanta färger i vyn
-        Dim MyGrid As DataGridViewCellStyle
-        MyGrid = DataGridView1.ColumnHeadersDefaultCellStyle
-        MyGrid.BackColor = Color.Gray
-        MyGrid.ForeColor = Color.White
-        MyGrid.Font = New Font(DataGridView1.Font, FontStyle.Regular)
+        Dim myGridStyle As DataGridViewCellStyle
+        myGridStyle = DataGridView1.ColumnHeadersDefaultCellStyle
+        myGridStyle.BackColor = Color.Gray
+        myGridStyle.ForeColor = Color.White
+        myGridStyle.Font = New Font(DataGridView1.Font, FontStyle.Regular)
         DataGridView1.Columns(0).Width = DataGridView1.Columns(0).MinimumWidth
         DataGridView1.Columns(1).Width = DataGridView1.Columns(1).MinimumWidth
         DataGridView1.Columns(3).DefaultCellStyle.Format = "N3"

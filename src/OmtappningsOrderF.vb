@@ -33,7 +33,7 @@ Public Class OmtappningsOrderF
     Sub hamptainnerecept()
         Dim con As Odbc.OdbcConnection
         Dim querystr As String
-        Dim rr As String
+        Dim kod As String
         Dim constring As String = "DSN=" & odbcsourcer & "; Database=" & receptdatabas & ";Uid=vrecuser;Pwd=" & odbclosen
         con = New Odbc.OdbcConnection(constring)
         con.Open()
@@ -49,9 +49,9 @@ Public Class OmtappningsOrderF
                 ' of a recipe, but a recipe whose rows differ in name or status appears once for
                 ' each combination.
                 If nullhantering(reader("Status"), "S") = "Aktiv" Then
-                    rr = nullhantering(reader("receptnr"), "S")
+                    kod = nullhantering(reader("receptnr"), "S")
                     Dim rn As String = nullhantering(reader("receptnamn"), "S")
-                    ReceptkodCB.Items.Add(rr)
+                    ReceptkodCB.Items.Add(kod)
                 End If
             Loop
         End If
@@ -496,7 +496,7 @@ Public Class OmtappningsOrderF
         ' no rows give -1.
         rr = r - 2
     End Function
-    Private Sub EmballageCB_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles FrEmballageCB.GotFocus
+    Private Sub FrEmballageCB_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles FrEmballageCB.GotFocus
         ReceptkodCB.EndUpdate()
         ReceptkodCB.Text = Rreceptnr
     End Sub
@@ -789,7 +789,7 @@ Public Class OmtappningsOrderF
 
         Dim con As Odbc.OdbcConnection
         Dim querystr As String
-        Dim rr As String
+        Dim kod As String
         Dim constring As String = "DSN=" & odbcsourcer & "; Database=" & receptdatabas & ";Uid=vrecuser;Pwd=" & odbclosen
         con = New Odbc.OdbcConnection(constring)
         con.Open()
@@ -800,11 +800,11 @@ Public Class OmtappningsOrderF
         Dim reader As Odbc.OdbcDataReader = com.ExecuteReader(CommandBehavior.CloseConnection)
         If reader.HasRows = True Then
             Do While reader.Read
-                rr = nullhantering(reader("XtrakodID"), "S")
+                kod = nullhantering(reader("XtrakodID"), "S")
                 Dim rn As String = nullhantering(reader("Xtrakodnamn"), "S")
                 ' ReceptkodCB_SelectedIndexChanged relies on this two-space "Xtra" suffix to
                 ' recognise and strip extra codes.
-                ReceptkodCB.Items.Add(rr & "  Xtra")
+                ReceptkodCB.Items.Add(kod & "  Xtra")
             Loop
         End If
         ReceptkodCB.Text = "Välj xtrakod"

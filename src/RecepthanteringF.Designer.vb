@@ -26,7 +26,7 @@ Partial Class RecepthanteringF
         Me.OmtappningsorderToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SkyddsinformationsRegisterToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.LagerLoggToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SdfsdaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.LitenOmtappningsorderToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ReceptnamnTB = New System.Windows.Forms.TextBox()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
@@ -261,7 +261,7 @@ Partial Class RecepthanteringF
         'MenuStrip1
         '
         Me.MenuStrip1.ImageScalingSize = New System.Drawing.Size(20, 20)
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.IngårIReceptToolStripMenuItem, Me.OmtappningsorderToolStripMenuItem, Me.SkyddsinformationsRegisterToolStripMenuItem, Me.LagerLoggToolStripMenuItem, Me.SdfsdaToolStripMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.IngårIReceptToolStripMenuItem, Me.OmtappningsorderToolStripMenuItem, Me.SkyddsinformationsRegisterToolStripMenuItem, Me.LagerLoggToolStripMenuItem, Me.LitenOmtappningsorderToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Padding = New System.Windows.Forms.Padding(4, 2, 0, 2)
@@ -293,11 +293,11 @@ Partial Class RecepthanteringF
         Me.LagerLoggToolStripMenuItem.Size = New System.Drawing.Size(83, 21)
         Me.LagerLoggToolStripMenuItem.Text = "LagerLogg"
         '
-        'SdfsdaToolStripMenuItem
+        'LitenOmtappningsorderToolStripMenuItem
         '
-        Me.SdfsdaToolStripMenuItem.Name = "SdfsdaToolStripMenuItem"
-        Me.SdfsdaToolStripMenuItem.Size = New System.Drawing.Size(24, 21)
-        Me.SdfsdaToolStripMenuItem.Text = " "
+        Me.LitenOmtappningsorderToolStripMenuItem.Name = "LitenOmtappningsorderToolStripMenuItem"
+        Me.LitenOmtappningsorderToolStripMenuItem.Size = New System.Drawing.Size(24, 21)
+        Me.LitenOmtappningsorderToolStripMenuItem.Text = " "
         '
         'ReceptnamnTB
         '

@@ -90,12 +90,12 @@ Partial Public Class RecepthanteringF
         Dim summa(10) As Double
         Getrecept = "Yes"
         Dim rad As Integer
-        Dim MyOleDbConnection As Odbc.OdbcConnection
+        Dim MyOdbcConnection As Odbc.OdbcConnection
         Dim selstring As String
 
         Dim sourcer As String = "DSN=" & odbcsourcer & "; Database=" & receptdatabas & ";" & "Uid=v2000;" & "Pwd=" & odbclosen
-        MyOleDbConnection = New Odbc.OdbcConnection(sourcer)
-        MyOleDbConnection.Open()
+        MyOdbcConnection = New Odbc.OdbcConnection(sourcer)
+        MyOdbcConnection.Open()
         Dim fel As Exception = Err.GetException()
 
         selstring = "SELECT * FROM recept "
@@ -104,35 +104,35 @@ Partial Public Class RecepthanteringF
         selstring = selstring & " order by ordning "
 
 
-        Dim MyOleDbCommand = New Odbc.OdbcCommand(selstring, MyOleDbConnection)
-        MyOleDbCommand.Parameters.AddWithValue("?", If(receptnr, ""))
+        Dim MyOdbcCommand = New Odbc.OdbcCommand(selstring, MyOdbcConnection)
+        MyOdbcCommand.Parameters.AddWithValue("?", If(receptnr, ""))
 
-        Dim MyOleDbDataReader As Odbc.OdbcDataReader = MyOleDbCommand.ExecuteReader(CommandBehavior.CloseConnection)
+        Dim MyOdbcDataReader As Odbc.OdbcDataReader = MyOdbcCommand.ExecuteReader(CommandBehavior.CloseConnection)
         If fel Is Nothing Then fel = Err.GetException()
         If fel IsNot Nothing Then
-            MyOleDbConnection.Close()
+            MyOdbcConnection.Close()
             On Error GoTo 0
             Throw fel
         End If
         ' rad is 1-based, while grid indexes are rad - 1.
         rad = 1
 
-        Do While MyOleDbDataReader.Read()
+        Do While MyOdbcDataReader.Read()
 
-            Rreceptnr = nullhantering(MyOleDbDataReader("Receptnr"), "S")
-            Rreceptnamn = nullhantering(MyOleDbDataReader("Receptnamn"), "S")
-            Rprodnr = nullhantering(MyOleDbDataReader("Prodnr"), "S")
+            Rreceptnr = nullhantering(MyOdbcDataReader("Receptnr"), "S")
+            Rreceptnamn = nullhantering(MyOdbcDataReader("Receptnamn"), "S")
+            Rprodnr = nullhantering(MyOdbcDataReader("Prodnr"), "S")
             pprodnr = Rprodnr
             hamptaprodukt("LikaNr")
             Rprodnamn = pprodnamn
             pantal = getproduktsaldo(Rprodnr)
-            Rvikt = nullhantering(MyOleDbDataReader("Vikt"), "T")
-            Rstvikt1 = nullhantering(MyOleDbDataReader("stvikt1"), "T")
-            Rextratext = nullhantering(MyOleDbDataReader("Extratext"), "S")
-            Rversion = nullhantering(MyOleDbDataReader("Version"), "S")
-            Rlagertyp = nullhantering(MyOleDbDataReader("Lagertyp"), "S")
-            Rfargkod = nullhantering(MyOleDbDataReader("Fargkod"), "S")
-            Rstatus = nullhantering(MyOleDbDataReader("Status"), "S")
+            Rvikt = nullhantering(MyOdbcDataReader("Vikt"), "T")
+            Rstvikt1 = nullhantering(MyOdbcDataReader("stvikt1"), "T")
+            Rextratext = nullhantering(MyOdbcDataReader("Extratext"), "S")
+            Rversion = nullhantering(MyOdbcDataReader("Version"), "S")
+            Rlagertyp = nullhantering(MyOdbcDataReader("Lagertyp"), "S")
+            Rfargkod = nullhantering(MyOdbcDataReader("Fargkod"), "S")
+            Rstatus = nullhantering(MyOdbcDataReader("Status"), "S")
 
             ' aktivsparr is set to "ID" on the first inactive row, so the warning shows only once
             ' per load until Nolla clears it.
@@ -154,13 +154,13 @@ Partial Public Class RecepthanteringF
                     If ReceptRegRB.Checked = True Then
 
                     Else
-                        MyOleDbConnection.Close()
+                        MyOdbcConnection.Close()
                         Exit Function
                     End If
                 End If
             End If
 
-            RSIkod = nullhantering(MyOleDbDataReader("SIKod"), "S")
+            RSIkod = nullhantering(MyOdbcDataReader("SIKod"), "S")
 
             DataGridView1.Item(1, rad - 1).Value = Rprodnr
             DataGridView1.Item(2, rad - 1).Value = Rprodnamn
@@ -188,7 +188,7 @@ Partial Public Class RecepthanteringF
         DataGridView1.CurrentCell = DataGridView1.Item(1, 0)
         rrl.Text = r
         SummeringRecept()
-        MyOleDbConnection.Close()
+        MyOdbcConnection.Close()
         ' Status, version and colour code come from the last row read. These are stored the same
         ' on every row of a recipe by Saverecept.
         StatusCB.Text = Rstatus
@@ -227,22 +227,22 @@ Partial Public Class RecepthanteringF
     ''' </summary>
     Function Saverecept(recnr As String)
         Saverecept = "Yes"
-        Dim MyOleDbConnection As Odbc.OdbcConnection
+        Dim MyOdbcConnection As Odbc.OdbcConnection
         Dim strsql As String
         Dim sourcer As String = "DSN=" + odbcsourcer + "; Database=" + receptdatabas + " ;" + "Uid=v2000;" + "Pwd=" + odbclosen
-        MyOleDbConnection = New Odbc.OdbcConnection(sourcer)
-        MyOleDbConnection.Open()
+        MyOdbcConnection = New Odbc.OdbcConnection(sourcer)
+        MyOdbcConnection.Open()
 
         strsql = "DELETE FROM Recept "
         strsql = strsql + " Where receptnr = ? "
         strsql = strsql + " AND recepttyp = 'Produktion' "
-        Dim MyOleDbCommand As Odbc.OdbcCommand = New Odbc.OdbcCommand(strsql, MyOleDbConnection)
-        MyOleDbCommand.Parameters.AddWithValue("?", nullhantering(RKodTB.Text, "S"))
+        Dim MyOdbcCommand As Odbc.OdbcCommand = New Odbc.OdbcCommand(strsql, MyOdbcConnection)
+        MyOdbcCommand.Parameters.AddWithValue("?", nullhantering(RKodTB.Text, "S"))
         Dim rowsaffected As Integer
-        rowsaffected = MyOleDbCommand.ExecuteNonQuery()
+        rowsaffected = MyOdbcCommand.ExecuteNonQuery()
 
-        Dim wherecolumns As String
-        Dim wherevalues As String
+        Dim kolumner As String
+        Dim varden As String
         Dim parametervarden As List(Of Object)
         Dim i As Integer
         i = 0
@@ -262,26 +262,26 @@ Partial Public Class RecepthanteringF
             ' A row with no product number, name or extra text is not saved.
             If Len(Rprodnr) < 1 And Len(Rprodnamn) < 1 And Len(Rextratext) < 1 Then
             Else
-                wherecolumns = ""
-                wherevalues = ""
+                kolumner = ""
+                varden = ""
                 parametervarden = New List(Of Object)
 
                 strsql = "INSERT INTO Recept "
 
-                wherecolumns = wherecolumns & "MyTimeStamp,"
-                wherevalues = wherevalues & "?,"
+                kolumner = kolumner & "MyTimeStamp,"
+                varden = varden & "?,"
                 parametervarden.Add(gettimestamp())
 
-                wherecolumns = wherecolumns & "Receptnr,"
-                wherevalues = wherevalues & "?,"
+                kolumner = kolumner & "Receptnr,"
+                varden = varden & "?,"
                 parametervarden.Add(nullhantering(RKodTB.Text, "S"))
-                wherecolumns = wherecolumns & "Ordning,"
-                wherevalues = wherevalues & "?,"
+                kolumner = kolumner & "Ordning,"
+                varden = varden & "?,"
                 ' Ordning stores the grid index, which is the order Getrecept reads the rows back
                 ' in.
                 parametervarden.Add(nullhantering(i, "T"))
 
-                wherecolumns = wherecolumns & "Version,"
+                kolumner = kolumner & "Version,"
                 ' When the version is kept, a shown version shorter than 9 characters is replaced
                 ' by today. Otherwise every saved row gets today as its version.
                 If BehalVersionCB.Checked Then
@@ -289,75 +289,75 @@ Partial Public Class RecepthanteringF
                     If Len(RVersionL.Text) < 9 Then
                         RVersionL.Text = today
                     End If
-                    wherevalues = wherevalues & "?,"
+                    varden = varden & "?,"
                     parametervarden.Add(RVersionL.Text)
                 Else
-                    wherevalues = wherevalues & "?,"
+                    varden = varden & "?,"
                     parametervarden.Add(today)
                 End If
 
-                wherecolumns = wherecolumns & "Receptnamn,"
-                wherevalues = wherevalues & "?,"
+                kolumner = kolumner & "Receptnamn,"
+                varden = varden & "?,"
                 parametervarden.Add(nullhantering(Rreceptnamn, "S"))
-                wherecolumns = wherecolumns & "Prodnr,"
-                wherevalues = wherevalues & "?,"
+                kolumner = kolumner & "Prodnr,"
+                varden = varden & "?,"
                 parametervarden.Add(nullhantering(Rprodnr, "S"))
 
-                wherecolumns = wherecolumns & "Prodnamn,"
-                wherevalues = wherevalues & "?,"
+                kolumner = kolumner & "Prodnamn,"
+                varden = varden & "?,"
                 parametervarden.Add(nullhantering(Rprodnamn, "S"))
 
-                wherecolumns = wherecolumns & "Vikt,"
-                wherevalues = wherevalues & "?,"
+                kolumner = kolumner & "Vikt,"
+                varden = varden & "?,"
                 parametervarden.Add(CDbl(nullhantering(Rvikt, "T")))
 
-                wherecolumns = wherecolumns & "Extratext,"
-                wherevalues = wherevalues & "?,"
+                kolumner = kolumner & "Extratext,"
+                varden = varden & "?,"
                 parametervarden.Add(nullhantering(Rextratext, "S"))
 
 
-                wherecolumns = wherecolumns & "StVikt1,"
-                wherevalues = wherevalues & "?,"
+                kolumner = kolumner & "StVikt1,"
+                varden = varden & "?,"
                 parametervarden.Add(CDbl(nullhantering(Rstvikt1, "T")))
 
-                wherecolumns = wherecolumns & "LagerTyp,"
-                wherevalues = wherevalues & "?,"
+                kolumner = kolumner & "LagerTyp,"
+                varden = varden & "?,"
                 parametervarden.Add(nullhantering(Rlagertyp, "S"))
 
-                wherecolumns = wherecolumns & "Fargkod,"
-                wherevalues = wherevalues & "?,"
+                kolumner = kolumner & "Fargkod,"
+                varden = varden & "?,"
                 parametervarden.Add(nullhantering(FargkodCB.Text, "S"))
 
                 ' Recepttyp is written as a literal and adds no parameter. The placeholders and
                 ' parametervarden must stay in the same order and count as the column list.
-                wherecolumns = wherecolumns & "Recepttyp,"
-                wherevalues = wherevalues & "'Produktion',"
+                kolumner = kolumner & "Recepttyp,"
+                varden = varden & "'Produktion',"
 
 
-                wherecolumns = wherecolumns & "Status,"
-                wherevalues = wherevalues & "?,"
+                kolumner = kolumner & "Status,"
+                varden = varden & "?,"
                 parametervarden.Add(StatusCB.Text)
 
-                wherecolumns = wherecolumns & "SiKod"
-                wherevalues = wherevalues & "? "
+                kolumner = kolumner & "SiKod"
+                varden = varden & "? "
                 parametervarden.Add(nullhantering(RSIkod, "S"))
 
-                strsql = strsql & "(" & wherecolumns & ") VALUES (" & wherevalues & ");"
+                strsql = strsql & "(" & kolumner & ") VALUES (" & varden & ");"
 
-                Dim MyOleDbCommand1 As Odbc.OdbcCommand = New Odbc.OdbcCommand(strsql, MyOleDbConnection)
+                Dim MyOdbcCommand1 As Odbc.OdbcCommand = New Odbc.OdbcCommand(strsql, MyOdbcConnection)
                 For Each parametervarde As Object In parametervarden
                     ' Nothing values are sent as an empty string.
-                    MyOleDbCommand1.Parameters.AddWithValue("?", If(parametervarde, ""))
+                    MyOdbcCommand1.Parameters.AddWithValue("?", If(parametervarde, ""))
                 Next
                 Dim rowsaffected1 As Integer
-                rowsaffected1 = MyOleDbCommand1.ExecuteNonQuery()
+                rowsaffected1 = MyOdbcCommand1.ExecuteNonQuery()
 
 
             End If
             i = i + 1
         Loop
 
-        MyOleDbConnection.Close()
+        MyOdbcConnection.Close()
     End Function
 
     Private Sub AvslutaK_Click(sender As Object, e As EventArgs) Handles AvslutaK.Click
@@ -759,7 +759,7 @@ Partial Public Class RecepthanteringF
         End If
     End Sub
 
-    Private Sub PrintDocument1_EndPrint(sender As Object, e As Printing.PrintEventArgs) Handles PrintDocument2.EndPrint
+    Private Sub PrintDocument2_EndPrint(sender As Object, e As Printing.PrintEventArgs) Handles PrintDocument2.EndPrint
         ' Only a real print marks the output "Final" and closes the preview. Rendering for the
         ' preview marks it "Temp".
         If e.PrintAction = Printing.PrintAction.PrintToPrinter Then

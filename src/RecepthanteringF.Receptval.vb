@@ -47,11 +47,11 @@ Partial Class RecepthanteringF
         End If
         cmdStr &= " ORDER by receptnr;"
 
-        Dim exceptionCmd As New OdbcCommand(cmdStr, odbcConnection)
-        exceptionCmd.Parameters.AddWithValue("@prodnr", ProdnrTB.Text)
-        exceptionCmd.Parameters.AddWithValue("@receptnr", ingreceptnr)
+        Dim cmd As New OdbcCommand(cmdStr, odbcConnection)
+        cmd.Parameters.AddWithValue("@prodnr", ProdnrTB.Text)
+        cmd.Parameters.AddWithValue("@receptnr", ingreceptnr)
         ' CloseConnection makes closing the reader also close the connection.
-        reader = exceptionCmd.ExecuteReader(CommandBehavior.CloseConnection)
+        reader = cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
         ' Utskriftspositioner
 
@@ -298,9 +298,9 @@ Partial Class RecepthanteringF
         cmdStr &= "Where receptnr = ?"
         cmdStr &= " AND recepttyp = 'Produktion' "
         cmdStr &= " order by ordning "
-        Dim exceptionCmd As New OdbcCommand(cmdStr, odbcConnection)
-        exceptionCmd.Parameters.AddWithValue("@receptnr", rn)
-        reader = exceptionCmd.ExecuteReader(CommandBehavior.CloseConnection)
+        Dim cmd As New OdbcCommand(cmdStr, odbcConnection)
+        cmd.Parameters.AddWithValue("@receptnr", rn)
+        reader = cmd.ExecuteReader(CommandBehavior.CloseConnection)
         If fel Is Nothing Then fel = Err.GetException()
         If fel IsNot Nothing Then
             odbcConnection.Close()

@@ -160,7 +160,7 @@ Partial Public Class RecepthanteringF
 
     End Sub
 
-    Private Sub AnmarkingLL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnmarkningLL.Click
+    Private Sub AnmarkningLL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnmarkningLL.Click
 
     End Sub
 
@@ -184,12 +184,12 @@ Partial Public Class RecepthanteringF
         If result = DialogResult.OK Then
             Dim mysqlconn As Odbc.OdbcConnection
             Dim sqlquery As String
-            Dim MyConnection As String
+            Dim MyConnectionString As String
 
             ' The ODBC placeholders are positional, so parameters must be added in the order the
             ' question marks appear. Their names are not used for matching.
-            MyConnection = "DSN=" & odbcsourcer & "; " & "Database=" & receptdatabas & " " & ";Uid=v2000;Pwd=" & odbclosen
-            mysqlconn = New Odbc.OdbcConnection(MyConnection)
+            MyConnectionString = "DSN=" & odbcsourcer & "; " & "Database=" & receptdatabas & " " & ";Uid=v2000;Pwd=" & odbclosen
+            mysqlconn = New Odbc.OdbcConnection(MyConnectionString)
             mysqlconn.Open()
             sqlquery = "DELETE FROM Recept "
             sqlquery += " Where receptnr = ? "
@@ -249,10 +249,10 @@ Partial Public Class RecepthanteringF
 
             Dim mysqlconn As Odbc.OdbcConnection
             Dim sqlquery As String
-            Dim MyConnection As String
+            Dim MyConnectionString As String
 
-            MyConnection = "DSN=" & odbcsourcer & "; " & "Database=" & receptdatabas & " " & ";Uid=v2000;Pwd=" & odbclosen
-            mysqlconn = New Odbc.OdbcConnection(MyConnection)
+            MyConnectionString = "DSN=" & odbcsourcer & "; " & "Database=" & receptdatabas & " " & ";Uid=v2000;Pwd=" & odbclosen
+            mysqlconn = New Odbc.OdbcConnection(MyConnectionString)
             mysqlconn.Open()
             sqlquery = "DELETE FROM Satsark "
             sqlquery += " Where satsnr = ? "
@@ -402,9 +402,9 @@ Partial Public Class RecepthanteringF
         Dim mysqlconn As Odbc.OdbcConnection
         Dim nr, nm, dt As String
         Dim sqlquery As String
-        Dim MyConnection As String
-        MyConnection = "DSN=" & odbcsourcer & "; " & "Database=" & receptdatabas & ";Uid=v2000;Pwd=" & odbclosen
-        mysqlconn = New Odbc.OdbcConnection(MyConnection)
+        Dim MyConnectionString As String
+        MyConnectionString = "DSN=" & odbcsourcer & "; " & "Database=" & receptdatabas & ";Uid=v2000;Pwd=" & odbclosen
+        mysqlconn = New Odbc.OdbcConnection(MyConnectionString)
         mysqlconn.Open()
 
 
@@ -460,30 +460,30 @@ Partial Public Class RecepthanteringF
         Dim resultat
         resultat = "Ja"
         Dim mysqlconn As Odbc.OdbcConnection
-        Dim MyConnection As String
-        MyConnection = "DSN=" & odbcsourcer & "; " & "Database=" & databasnamn & ";Uid=v2000;Pwd=" & odbclosen
-        mysqlconn = New Odbc.OdbcConnection(MyConnection)
+        Dim MyConnectionString As String
+        MyConnectionString = "DSN=" & odbcsourcer & "; " & "Database=" & databasnamn & ";Uid=v2000;Pwd=" & odbclosen
+        mysqlconn = New Odbc.OdbcConnection(MyConnectionString)
         mysqlconn.Open()
         Dim sqlquery As String
-        Dim varde2 As String
-        Dim varde3 As String
+        Dim kolumner As String
+        Dim varden As String
 
         sqlquery = "INSERT INTO LagerLogg "
-        varde2 = "" : varde3 = ""
-        varde2 += "clientid,"
-        varde3 += "?,"
-        varde2 += "MyTimeStamp,"
-        varde3 += "?,"
+        kolumner = "" : varden = ""
+        kolumner += "clientid,"
+        varden += "?,"
+        kolumner += "MyTimeStamp,"
+        varden += "?,"
 
-        varde2 += "Datum,"
-        varde3 += "?,"
-        varde2 += "Id,"
-        varde3 += "?,"
-        varde2 += "Prodnr,"
-        varde3 += "?,"
-        varde2 += "Antal"
-        varde3 += "?"
-        sqlquery += "(" & varde2 & ") VALUES (" & varde3 & ");"
+        kolumner += "Datum,"
+        varden += "?,"
+        kolumner += "Id,"
+        varden += "?,"
+        kolumner += "Prodnr,"
+        varden += "?,"
+        kolumner += "Antal"
+        varden += "?"
+        sqlquery += "(" & kolumner & ") VALUES (" & varden & ");"
 
         ' Product numbers of length 0 or 1 are not logged, but the connection is still opened and
         ' closed.
@@ -512,12 +512,12 @@ Partial Public Class RecepthanteringF
     Sub Hamtafargkod()
         Dim mysqlconn As Odbc.OdbcConnection
         Dim sqlquery, fk, rn As String
-        Dim MyConnection As String
+        Dim MyConnectionString As String
         For plats As Integer = 1 To 10
             forpack(plats) = ""
         Next
-        MyConnection = "DSN=" & odbcsourcer & "; " & "Database=" & receptdatabas & ";Uid=v2000;Pwd=" & odbclosen
-        mysqlconn = New Odbc.OdbcConnection(MyConnection)
+        MyConnectionString = "DSN=" & odbcsourcer & "; " & "Database=" & receptdatabas & ";Uid=v2000;Pwd=" & odbclosen
+        mysqlconn = New Odbc.OdbcConnection(MyConnectionString)
         mysqlconn.Open()
 
 
@@ -552,9 +552,9 @@ Partial Public Class RecepthanteringF
         resultat = ""
         Dim mysqlconn As Odbc.OdbcConnection
         Dim sqlquery As String
-        Dim MyConnection As String
-        MyConnection = "DSN=" & odbcsourcer & "; " & "Database=" & receptdatabas & ";Uid=v2000;Pwd=" & odbclosen
-        mysqlconn = New Odbc.OdbcConnection(MyConnection)
+        Dim MyConnectionString As String
+        MyConnectionString = "DSN=" & odbcsourcer & "; " & "Database=" & receptdatabas & ";Uid=v2000;Pwd=" & odbclosen
+        mysqlconn = New Odbc.OdbcConnection(MyConnectionString)
         mysqlconn.Open()
         sqlquery = "SELECT * FROM anmarkning "
         sqlquery += " Where receptnr = ? "
@@ -586,7 +586,7 @@ Partial Public Class RecepthanteringF
 
     End Sub
 
-    Private Sub SdfsdaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SdfsdaToolStripMenuItem.Click
+    Private Sub LitenOmtappningsorderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LitenOmtappningsorderToolStripMenuItem.Click
         OmtappningsOrderF.Size = New System.Drawing.Size(300, 300)
         OmtappningsOrderF.BringToFront()
     End Sub
@@ -601,9 +601,9 @@ Partial Public Class RecepthanteringF
         Dim resultat
         Dim mysqlconn As Odbc.OdbcConnection
         Dim sqlquery As String
-        Dim MyConnection As String
-        MyConnection = "DSN=" & odbcsourcer & "; " & "Database=" & receptdatabas & ";Uid=v2000;Pwd=" & odbclosen
-        mysqlconn = New Odbc.OdbcConnection(MyConnection)
+        Dim MyConnectionString As String
+        MyConnectionString = "DSN=" & odbcsourcer & "; " & "Database=" & receptdatabas & ";Uid=v2000;Pwd=" & odbclosen
+        mysqlconn = New Odbc.OdbcConnection(MyConnectionString)
         mysqlconn.Open()
 
         sqlquery = "DELETE FROM anmarkning "
@@ -614,16 +614,16 @@ Partial Public Class RecepthanteringF
         command.Parameters.AddWithValue("receptnr", rnr & "")
         command.ExecuteNonQuery()
 
-        Dim varde2 As String
-        Dim varde3 As String
+        Dim kolumner As String
+        Dim varden As String
         sqlquery = "INSERT INTO  Anmarkning "
-        varde2 = "" : varde3 = ""
+        kolumner = "" : varden = ""
 
-        varde2 += "receptnr,"
-        varde3 += "?,"
-        varde2 += "AnmText"
-        varde3 += "?"
-        sqlquery += "(" & varde2 & ") VALUES (" & varde3 & ");"
+        kolumner += "receptnr,"
+        varden += "?,"
+        kolumner += "AnmText"
+        varden += "?"
+        sqlquery += "(" & kolumner & ") VALUES (" & varden & ");"
 
         command = New Odbc.OdbcCommand(sqlquery, mysqlconn)
         command.Parameters.AddWithValue("receptnr", rnr & "")

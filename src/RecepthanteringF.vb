@@ -106,7 +106,7 @@ Partial Public Class RecepthanteringF
     Friend WithEvents PrintDocument3 As Printing.PrintDocument
     Friend WithEvents RKodTB As TextBox
     Friend WithEvents Label16 As Label
-    Friend WithEvents SdfsdaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents LitenOmtappningsorderToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents InfogB As Button
     Friend WithEvents EndastAktivCB As CheckBox
     Friend WithEvents Label14 As Label

@@ -16,9 +16,9 @@ Public Class Startmeny
     End Sub
 
     Private Sub Startmeny_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim aFrmSize As Rectangle = Screen.PrimaryScreen.WorkingArea
-        Me.Top = (aFrmSize.Height / 2) - (Me.Height / 2)
-        Me.Left = (aFrmSize.Width / 2) - (Me.Width / 2)
+        Dim workingRectangle As Rectangle = Screen.PrimaryScreen.WorkingArea
+        Me.Top = (workingRectangle.Height / 2) - (Me.Height / 2)
+        Me.Left = (workingRectangle.Width / 2) - (Me.Width / 2)
 
         receptdatabas = "Recept1"
         Ver.Text = "Version: " & vernr

@@ -137,11 +137,11 @@ Public Class SynonymF
     Private Sub RensB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RensB.Click
         MDlib.monoradklar(DataGridView1)
 
-        Dim demokod As String
+        Dim receptkod As String
         Dim i As Integer
         For i = 0 To DataGridView1.RowCount - 1
-            demokod = DataGridView1.Rows(i).Cells(0).Value
-            If kollaomreceptfinns(demokod) = "Nej" Then
+            receptkod = DataGridView1.Rows(i).Cells(0).Value
+            If kollaomreceptfinns(receptkod) = "Nej" Then
                 ' Only the cell style changes, not the data, so Spara does not store the grey
                 ' marking and a reload clears it.
                 DataGridView1.Rows(i).Cells(0).Style.BackColor = Color.Gray
