@@ -116,8 +116,7 @@ Public Class EmballageF
 
 
     Private Sub Huvud_Click(sender As Object, e As EventArgs) Handles Huvud.Click
-        Dim id As String
-        id = getembalageproduktnr("75 ml plast fl")
+        getembalageproduktnr("75 ml plast fl")
     End Sub
 
     Private Sub ReceptnrTB_KeyUp(sender As Object, e As KeyEventArgs) Handles ReceptnrTB.KeyUp

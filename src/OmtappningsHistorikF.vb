@@ -1,6 +1,4 @@
-Imports System.Data.Sql
 Imports System.Data.Odbc
-Imports System.Net.Security
 Imports System
 Imports System.Drawing.Printing
 
@@ -49,17 +47,7 @@ Public Class OmtappningsHistorikF
     End Sub
 
     Function CreateDataSet() As DataSet
-        Dim sqlstr As String
-        Dim user As String
-        Dim password As String
-        Dim provider As New OdbcDataAdapter
-
-        user = "v2000"
-        password = odbclosen
-
-        Dim databasenamn As String
-        databasenamn = receptdatabas
-        Dim strConnString As String = "DSN=" & odbcsourcer & "; Database=" & databasenamn & ";Uid=" & user & ";Pwd=" & password
+        Dim strConnString As String = "DSN=" & odbcsourcer & "; Database=" & receptdatabas & ";Uid=v2000;Pwd=" & odbclosen
         Dim sqlStr1 As String = ""
 
         sqlStr1 = "SELECT * FROM OmtappningsOrder "

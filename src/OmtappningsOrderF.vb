@@ -50,7 +50,6 @@ Public Class OmtappningsOrderF
                 ' each combination.
                 If nullhantering(reader("Status"), "S") = "Aktiv" Then
                     kod = nullhantering(reader("receptnr"), "S")
-                    Dim rn As String = nullhantering(reader("receptnamn"), "S")
                     ReceptkodCB.Items.Add(kod)
                 End If
             Loop
@@ -61,9 +60,6 @@ Public Class OmtappningsOrderF
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         monosida(sender, e)
 
-        Dim boxFont As New Font("Arial", 12, FontStyle.Regular)
-        Dim topMargin As Integer = e.MarginBounds.Top
-        Dim centerFormat As New StringFormat
         Dim topsp As Integer
         topsp = 8
         Dim ps, pe As Point
@@ -328,7 +324,7 @@ Public Class OmtappningsOrderF
             PrintDocument1.PrintController = skrivarstyrning
         Else
 
-            PrintDocument1.PrinterSettings.Copies = CShort(1)
+            PrintDocument1.PrinterSettings.Copies = 1
             PrintDocument1.Print()
         End If
         sMessage = "Godkänns utskriften ?"
@@ -347,9 +343,7 @@ Public Class OmtappningsOrderF
                 Exit Sub
             End If
             If CDbl(AntalTB.Text) > 0 Then
-                Dim pemballage As String
-                pemballage = EMBTB.Text
-                pprodnr = getembalageproduktnr(pemballage)
+                pprodnr = getembalageproduktnr(EMBTB.Text)
 
                 ' A product number of three characters or fewer counts as no packaging found, and
                 ' nothing is booked.
@@ -396,8 +390,6 @@ Public Class OmtappningsOrderF
 
     Private Sub ReceptkodCB_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReceptkodCB.SelectedIndexChanged
         Dim xtra As String = ""
-        Dim receptval As String = ""
-        receptval = ReceptkodCB.SelectedItem
         ' Xtra items are listed as the code plus two spaces and "Xtra", so the marker starts at
         ' position 4 or later. An empty code puts it at position 3, and that item is handled as a
         ' recipe.
@@ -449,7 +441,6 @@ Public Class OmtappningsOrderF
     End Sub
     Function getrecept(ByVal receptnr As String)
         Dim querystr As String
-        Dim anv(10) As Double
         Dim con As Odbc.OdbcConnection
         Dim constring As String = "DSN=" & odbcsourcer & "; Database=" & receptdatabas & ";Uid=vrecuser;Pwd=" & odbclosen
         con = New Odbc.OdbcConnection(constring)
@@ -668,14 +659,12 @@ Public Class OmtappningsOrderF
             querystr = "DELETE FROM Omtappningsorder "
             querystr = querystr & " Where OmtappningsID = ? "
             Dim com As Odbc.OdbcCommand = New Odbc.OdbcCommand(querystr, con)
-            com.Parameters.AddWithValue("@OmtappningsID", CStr(nullhantering(NastaOmtappningsIDl.Text, "S")))
+            com.Parameters.AddWithValue("@OmtappningsID", nullhantering(NastaOmtappningsIDl.Text, "S"))
             com.ExecuteNonQuery()
             Dim fieldstr As String = ""
             Dim valstr As String = ""
             Dim com2 As Odbc.OdbcCommand = New Odbc.OdbcCommand()
             com2.Connection = con
-
-            Dim r As Integer = rr
             ' ODBC parameters are positional. Each AddWithValue below must be added in the same order
             ' as its ? in valstr. The literal values for Status, Specialvikt and Ejstandardetikett
             ' take no parameter slot.
@@ -687,10 +676,10 @@ Public Class OmtappningsOrderF
             ' as the stored order.
             NastaOmtappningsIDl.Text = getnummer("Next", "Nästa OmtappningsID")
             valstr = valstr & "?,"
-            com2.Parameters.AddWithValue("@OmtappningsID", CStr(nullhantering(NastaOmtappningsIDl.Text, "S")))
+            com2.Parameters.AddWithValue("@OmtappningsID", nullhantering(NastaOmtappningsIDl.Text, "S"))
             fieldstr = fieldstr & "Regdatum,"
             valstr = valstr & "?,"
-            com2.Parameters.AddWithValue("@Regdatum", CStr(today))
+            com2.Parameters.AddWithValue("@Regdatum", today)
 
             fieldstr = fieldstr & "Status,"
             valstr = valstr & "'" & "Beordrad" & "',"
@@ -702,20 +691,20 @@ Public Class OmtappningsOrderF
                 Rreceptnr = pprodnr
             End If
             valstr = valstr & "?,"
-            com2.Parameters.AddWithValue("@Produktkod", CStr(Rreceptnr))
+            com2.Parameters.AddWithValue("@Produktkod", Rreceptnr)
             fieldstr = fieldstr & "Produktnamn,"
             valstr = valstr & "?,"
-            com2.Parameters.AddWithValue("@Produktnamn", CStr(nullhantering(Rreceptnamn, "S")))
+            com2.Parameters.AddWithValue("@Produktnamn", nullhantering(Rreceptnamn, "S"))
 
             fieldstr = fieldstr & "Omtappasfran,"
             valstr = valstr & "?,"
-            com2.Parameters.AddWithValue("@Omtappasfran", CStr(nullhantering(Synnamnl.Text, "S")))
+            com2.Parameters.AddWithValue("@Omtappasfran", nullhantering(Synnamnl.Text, "S"))
             fieldstr = fieldstr & "Omtappasfranantal,"
             valstr = valstr & "?,"
             com2.Parameters.AddWithValue("@Omtappasfranantal", CStr(nullhantering(AntalTB.Text, "T")))
             fieldstr = fieldstr & "Omtappasfranvikt,"
             valstr = valstr & "?,"
-            com2.Parameters.AddWithValue("@Omtappasfranvikt", CStr(kommatillpunkt(nullhantering(ViktTB.Text, "T"))))
+            com2.Parameters.AddWithValue("@Omtappasfranvikt", kommatillpunkt(nullhantering(ViktTB.Text, "T")))
 
             fieldstr = fieldstr & "Specialvikt,"
             If SpecViktCB.Checked = True Then
@@ -726,25 +715,25 @@ Public Class OmtappningsOrderF
 
             fieldstr = fieldstr & "Tillemballage,"
             valstr = valstr & "?,"
-            com2.Parameters.AddWithValue("@Tillemballage", CStr(nullhantering(EMBTB.Text, "S")))
+            com2.Parameters.AddWithValue("@Tillemballage", nullhantering(EMBTB.Text, "S"))
 
             fieldstr = fieldstr & "Ovrigt,"
             valstr = valstr & "?,"
-            com2.Parameters.AddWithValue("@Ovrigt", CStr(nullhantering(OvrigtTB.Text, "S")))
+            com2.Parameters.AddWithValue("@Ovrigt", nullhantering(OvrigtTB.Text, "S"))
 
             fieldstr = fieldstr & "Ejstandardetikett,"
             If EjStandardCB.Checked = True Then
-                valstr = valstr & nullhantering("1", "T") & ","
+                valstr = valstr & "1,"
             Else
-                valstr = valstr & nullhantering("0", "T") & ","
+                valstr = valstr & "0,"
             End If
             fieldstr = fieldstr & "Hardare,"
             valstr = valstr & "?,"
-            com2.Parameters.AddWithValue("@Hardare", CStr(nullhantering(HardareTB.Text, "S")))
+            com2.Parameters.AddWithValue("@Hardare", nullhantering(HardareTB.Text, "S"))
 
             fieldstr = fieldstr & "Hardarevikt"
             valstr = valstr & "? "
-            com2.Parameters.AddWithValue("@Hardarevikt", CStr(kommatillpunkt(nullhantering(HViktTB.Text, "T"))))
+            com2.Parameters.AddWithValue("@Hardarevikt", kommatillpunkt(nullhantering(HViktTB.Text, "T")))
 
             querystr = querystr & "(" & fieldstr & ") VALUES (" & valstr & ");"
 
@@ -801,7 +790,6 @@ Public Class OmtappningsOrderF
         If reader.HasRows = True Then
             Do While reader.Read
                 kod = nullhantering(reader("XtrakodID"), "S")
-                Dim rn As String = nullhantering(reader("Xtrakodnamn"), "S")
                 ' ReceptkodCB_SelectedIndexChanged relies on this two-space "Xtra" suffix to
                 ' recognise and strip extra codes.
                 ReceptkodCB.Items.Add(kod & "  Xtra")
@@ -850,10 +838,10 @@ Public Class OmtappningsOrderF
 
         fieldstr = fieldstr & "clientid,"
         valstr = valstr & "?,"
-        com2.Parameters.AddWithValue("@clientid", CStr(KlientID))
+        com2.Parameters.AddWithValue("@clientid", KlientID)
         fieldstr = fieldstr & "MyTimeStamp,"
         valstr = valstr & "?,"
-        com2.Parameters.AddWithValue("@MyTimeStamp", CStr(gettimestamp()))
+        com2.Parameters.AddWithValue("@MyTimeStamp", gettimestamp())
 
         fieldstr = fieldstr & "Datum,"
         valstr = valstr & "?,"
@@ -866,7 +854,7 @@ Public Class OmtappningsOrderF
         com2.Parameters.AddWithValue("@Prodnr", Artiknr)
         fieldstr = fieldstr & "Antal"
         valstr = valstr & "?"
-        com2.Parameters.AddWithValue("@Antal", CStr(kommatillpunkt(Antal)))
+        com2.Parameters.AddWithValue("@Antal", kommatillpunkt(Antal))
 
         querystr = querystr & "(" & fieldstr & ") VALUES (" & valstr & ");"
         If Len(Artiknr) > 1 Then

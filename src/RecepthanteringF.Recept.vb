@@ -87,7 +87,6 @@ Partial Public Class RecepthanteringF
         ' and the next statement runs. A connection or query that fails is raised to the caller.
         On Error Resume Next
 
-        Dim summa(10) As Double
         Getrecept = "Yes"
         Dim rad As Integer
         Dim MyOdbcConnection As Odbc.OdbcConnection
@@ -138,15 +137,12 @@ Partial Public Class RecepthanteringF
             ' per load until Nolla clears it.
             If EndastAktivCB.Checked = True Then
                 If Rstatus <> "Aktiv" And aktivsparr <> "ID" Then
-                    Dim trepil As String
-                    trepil = "Recepten är EJ AKTIV"
-                    Dim meddtext As String = trepil
+                    Dim meddtext As String = "Recepten är EJ AKTIV"
                     Dim meddrubrik As String = "OBSERVERA !"
                     Dim meddbut As MessageBoxButtons = MessageBoxButtons.OKCancel
-                    Dim meddansw As DialogResult
 
                     aktivsparr = "ID"
-                    meddansw = MessageBox.Show(meddtext, meddrubrik, meddbut)
+                    MessageBox.Show(meddtext, meddrubrik, meddbut)
 
                     ' In recipe registration the load continues so an inactive recipe can still be
                     ' edited. In other modes it stops, leaving only the rows read so far in the
@@ -238,8 +234,7 @@ Partial Public Class RecepthanteringF
         strsql = strsql + " AND recepttyp = 'Produktion' "
         Dim MyOdbcCommand As Odbc.OdbcCommand = New Odbc.OdbcCommand(strsql, MyOdbcConnection)
         MyOdbcCommand.Parameters.AddWithValue("?", nullhantering(RKodTB.Text, "S"))
-        Dim rowsaffected As Integer
-        rowsaffected = MyOdbcCommand.ExecuteNonQuery()
+        MyOdbcCommand.ExecuteNonQuery()
 
         Dim kolumner As String
         Dim varden As String
@@ -309,7 +304,7 @@ Partial Public Class RecepthanteringF
 
                 kolumner = kolumner & "Vikt,"
                 varden = varden & "?,"
-                parametervarden.Add(CDbl(nullhantering(Rvikt, "T")))
+                parametervarden.Add(nullhantering(Rvikt, "T"))
 
                 kolumner = kolumner & "Extratext,"
                 varden = varden & "?,"
@@ -318,7 +313,7 @@ Partial Public Class RecepthanteringF
 
                 kolumner = kolumner & "StVikt1,"
                 varden = varden & "?,"
-                parametervarden.Add(CDbl(nullhantering(Rstvikt1, "T")))
+                parametervarden.Add(nullhantering(Rstvikt1, "T"))
 
                 kolumner = kolumner & "LagerTyp,"
                 varden = varden & "?,"
@@ -349,8 +344,7 @@ Partial Public Class RecepthanteringF
                     ' Nothing values are sent as an empty string.
                     MyOdbcCommand1.Parameters.AddWithValue("?", If(parametervarde, ""))
                 Next
-                Dim rowsaffected1 As Integer
-                rowsaffected1 = MyOdbcCommand1.ExecuteNonQuery()
+                MyOdbcCommand1.ExecuteNonQuery()
 
 
             End If
@@ -583,9 +577,7 @@ Partial Public Class RecepthanteringF
         t = Kollaomreceptfinns(Rreceptnr)
         If t = "Ja" Then
 
-            Dim trepil As String
-            trepil = "Vill du verkligen ersätta befintlig recept    " & Rreceptnr & " ?"
-            Dim meddtext As String = trepil
+            Dim meddtext As String = "Vill du verkligen ersätta befintlig recept    " & Rreceptnr & " ?"
             Dim meddrubrik As String = "Recept kontroll"
             Dim meddbut As MessageBoxButtons = MessageBoxButtons.YesNo
             Dim meddansw As DialogResult

@@ -14,23 +14,16 @@ Partial Class RecepthanteringF
     Private Sub PrintDocument3_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument3.PrintPage
         monosida(sender, e)
 
-        Dim arialFont As New Font("Arial", 12, FontStyle.Regular)
         Dim y As Integer
         Dim x As Integer
         Dim topMargin As Integer = e.MarginBounds.Top
-        Dim sf As New StringFormat
 
-        Dim viktsumma(10) As Double
-
-        Static fldx As Double = 0
-        Static kgrec As Integer = 1
         Dim odbcConnection As OdbcConnection
         Dim connStr As String
         Dim cmdStr As String
 
         Dim reader As OdbcDataReader
 
-        cmdStr = ""
         connStr = "DSN=" & odbcsourcer & "; Database=" & receptdatabas & ";Uid=appuser;Pwd=" & odbclosen
         odbcConnection = New OdbcConnection(connStr)
         odbcConnection.Open()
@@ -278,10 +271,6 @@ Partial Class RecepthanteringF
 
         On Error Resume Next
 
-        Dim viktsumma(10) As Double
-
-        Dim kgrec As Integer
-
         Dim odbcConnection As OdbcConnection
         Dim connStr As String
         Dim cmdStr As String
@@ -308,10 +297,8 @@ Partial Class RecepthanteringF
             Throw fel
         End If
 
-        kgrec = 1
         While reader.Read
             Kollaomreceptfinns = "Ja"
-            kgrec += 1
 
         End While
 

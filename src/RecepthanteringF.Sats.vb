@@ -3,12 +3,8 @@ Partial Public Class RecepthanteringF
 
     Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
         monosida(sender, e)
-        Dim printFont As New Font("Arial", 12, FontStyle.Regular)
         Dim toppos As Integer
         Dim p1, p2 As Point
-        Dim bounds As Rectangle = e.MarginBounds
-        Dim top As Single = bounds.Top
-        Dim strFormat As New StringFormat()
         toppos = 8
 
         e.Graphics.DrawString("EXEMPELFABRIKEN", LargeFontB, BlackFont, 40, toppos)
@@ -173,7 +169,6 @@ Partial Public Class RecepthanteringF
 
     Private Sub RaderaReceptB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RaderaReceptB.Click
         Dim message, caption As String
-        Dim varning As Integer
         Dim buttons As MessageBoxButtons
         Dim result As DialogResult
         ' Displays the MessageBox.
@@ -211,8 +206,7 @@ Partial Public Class RecepthanteringF
     End Sub
 
     Private Sub RaderaSatsB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RaderaSatsB.Click
-        Dim message, caption, uppgift As String
-        Dim varning As Integer
+        Dim message, caption As String
         Dim buttons As MessageBoxButtons
         Dim result As DialogResult
         ' Displays the MessageBox.
@@ -241,7 +235,7 @@ Partial Public Class RecepthanteringF
 
                 ' The transaction id is "Sats" followed by the batch number, for example batch
                 ' 1234 gives "Sats1234".
-                uppgift = TillLagerLogg(Rprodnr, "Sats" & RKodTB.Text, Rvikt, today)
+                TillLagerLogg(Rprodnr, "Sats" & RKodTB.Text, Rvikt, today)
 
 
             Next

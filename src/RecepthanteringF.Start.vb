@@ -1,10 +1,4 @@
-Imports System.Drawing.Printing
-Imports System.ComponentModel
-Imports System.Data.OleDb
 Imports System.Data.Odbc
-Imports System.Drawing.Drawing2D
-Imports System.Data.SqlClient
-Imports System.Data.Common
 
 Partial Public Class RecepthanteringF
     Inherits System.Windows.Forms.Form

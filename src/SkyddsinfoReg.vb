@@ -55,7 +55,6 @@ Public Class SkyddsinfoReg
 
         ' The database name is fixed to Recept here instead of being read from a setting.
         connStr = "DSN=" & odbcsourcer & "; Database=Recept;Uid=appuser;Pwd=" & odbclosen
-        cmdStr = ""
 
         cmdStr = "SELECT * FROM Skyddsinfo "
         cmdStr &= " order by Receptnr"

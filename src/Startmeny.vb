@@ -84,11 +84,9 @@ Public Class Startmeny
         Dim myCommand1 As OdbcCommand = New OdbcCommand(sqlquery, myConnection)
         myCommand1.Parameters.AddWithValue("@Programnamn", If(kod, ""))
         Dim myReader As OdbcDataReader = myCommand1.ExecuteReader(CommandBehavior.CloseConnection)
-        Dim thisrow1 As Integer = 1
         If myReader.HasRows Then
             While myReader.Read()
                 hamptaversion = myReader("AktuellVersion")
-                thisrow1 = thisrow1 + 1
             End While
         End If
         myConnection.Close()

@@ -1,11 +1,7 @@
 Imports System.Drawing
 Imports System.Windows.Forms
-Imports System.Drawing.Printing
-Imports System.Data.DataTable
 Imports System.Data
 Imports System.Data.Odbc
-Imports VB = Microsoft.VisualBasic
-Imports System.Timers
 
 Public Class SynonymF
 
@@ -24,7 +20,7 @@ Public Class SynonymF
 
     Private Sub SynonymF_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim area, CurrentScreen As Rectangle
+        Dim CurrentScreen As Rectangle
         CurrentScreen = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea
         Me.Top = (CurrentScreen.Height / 2) - (Me.Height / 2)
         Me.Left = (CurrentScreen.Width / 2) - (Me.Width / 2)
@@ -53,7 +49,6 @@ Public Class SynonymF
     Function CreateDataSet() As DataSet
         Dim odbccon, strSQL As String
         odbccon = "DSN=" & MDlib.odbcsourcer & "; Database=" & MDlib.receptdatabas & ";Uid=v2000;Pwd=" & MDlib.odbclosen
-        strSQL = ""
         strSQL = "SELECT * FROM Synonymreg "
         strSQL = strSQL + " order by receptnr"
 
@@ -172,9 +167,6 @@ Public Class SynonymF
             End If
         End If
 
-        Dim demokod As String
-        demokod = DataGridView1.Rows.Count
-
         DataGridView1.FirstDisplayedScrollingRowIndex = DataGridView1.RowCount - 1
         ' Under Mono the row is made by entering the new-row line (MDlib.mononyrad), as Mono's grid
         ' fails on a row added with AddNew.
@@ -215,7 +207,6 @@ Public Class SynonymF
 
     Function getrecept(ByVal receptnr As String)
         On Error Resume Next
-        Dim rec(10) As Double
 
         Dim odbccon, strSQL As String
         odbccon = "DSN=" & MDlib.odbcsourcer & "; Database=" & MDlib.receptdatabas & ";Uid=v2000;Pwd=" & MDlib.odbclosen

@@ -1,6 +1,4 @@
-Imports System.Drawing.Font
 Imports System.Drawing.Printing
-Imports System.Drawing.StringFormat
 
 
 Public Class Testform

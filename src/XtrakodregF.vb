@@ -47,7 +47,6 @@ Public Class XtrakodregF
         Dim objSqlString As String
         objConnString = "DSN=" & odbcsourcer & "; Database= " & receptdatabas & ";Uid=v2000;Pwd=" & odbclosen
 
-        objSqlString = ""
         objSqlString = "SELECT * FROM XtrakodReg "
         objSqlString = objSqlString & " order by XtrakodID"
 
