@@ -9,11 +9,6 @@ Public Class EmballageF
     Dim ds As New DataSet
     Private c As Integer
     Private r As Integer
-    ''' <summary>
-    ''' The builder generates the insert, update and delete commands that dtAdapter.Update uses in
-    ''' Spara_Click, so it must live as long as the adapter. It needs the single-table SELECT * in
-    ''' CreateDataSet.
-    ''' </summary>
     Dim builder As New Odbc.OdbcCommandBuilder(dtAdapter)
 
 
@@ -24,7 +19,6 @@ Public Class EmballageF
         screenSize = Screen.PrimaryScreen.WorkingArea
         screenWidth = screenSize.Width
         screenHeight = screenSize.Height
-        ' Centres the form on the primary screen's working area, which excludes the taskbar.
         Me.Top = (screenHeight / 2) - (Me.Height / 2)
         Me.Left = (screenWidth / 2) - (Me.Width / 2)
 
@@ -109,8 +103,6 @@ Public Class EmballageF
             ' Uppdatera databasen
             dtAdapter.Update(ds.Tables(0))
         End If
-        ' This runs even when nothing changed. If Update throws, it is never reached and pending
-        ' edits remain.
         ds.AcceptChanges()
     End Sub
 
@@ -203,8 +195,7 @@ Public Class EmballageF
     Private Sub ProdForslagCB_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ProdForslagCB.SelectedIndexChanged
 
         pprodnr = ProdForslagCB.Text
-        ' Removes the " - antiforpack" suffix added in hamptaprodnrforslag. For example, "12345 -
-        ' 6" becomes "12345".
+        ' Removes the " - antiforpack" suffix added in hamptaprodnrforslag.
         If InStr(pprodnr, " -") > 0 Then
             pprodnr = Microsoft.VisualBasic.Left(pprodnr, InStr(pprodnr, " -") - 1)
         End If
@@ -269,7 +260,6 @@ Public Class EmballageF
             OmtappningsOrderF.EMBTB.Text = DataGridView1.Item(2, r).Value
             OmtappningsOrderF.ExtratextL.Text = ""
             OmtappningsOrderF.ExtratextL.Text = nullhantering(DataGridView1.Item(3, r).Value, "S")
-            ' For example, 3 gives "3.0", 12.3456 gives "12.346", and 0.25 gives "0.25".
             OmtappningsOrderF.ViktTB.Text = Format(DataGridView1.Item(4, r).Value, "###0.0##")
             OmtappningsOrderF.ToleransTB.Text = nullhantering(DataGridView1.Item(5, r).Value, "T")
             OmtappningsOrderF.Labeltb.Text = nullhantering(DataGridView1.Item(7, r).Value, "S")
@@ -284,10 +274,8 @@ Public Class EmballageF
         Dim sqlConn As New OdbcConnection(strConn)
         sqlConn.Open()
 
-        ' This is a prefix search that returns at most 20 rows. The upper bound appends "ö"
-        ' characters so that numbers beginning with the typed text fall inside the range, on the
-        ' assumption that "ö" sorts after the characters used in product numbers. For example,
-        ' "12" searches "12" through "12öööööööööö".
+        ' A prefix search of at most 20 rows: the upper bound appends "ö" characters so that
+        ' numbers beginning with the typed text fall inside the range.
         Dim sqlStr As String = "SELECT top (20) prodnummer, antiforpack   FROM produktreg"
         sqlStr += " Where prodnummer >= ?"
         sqlStr += " And prodnummer <= ?"

@@ -8,10 +8,6 @@ Public Class OmtappningsHistorikF
     Dim objCmd As New OdbcCommand
     Dim dtAdapter As New OdbcDataAdapter
     Dim ds As New DataSet
-    ''' <summary>
-    ''' The builder derives the UPDATE used by Spara_Click from the SELECT * command, so the table
-    ''' needs a primary key.
-    ''' </summary>
     Dim builder As New OdbcCommandBuilder(dtAdapter)
 
     Private Sub OmtappningsHistorikF_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -29,8 +25,7 @@ Public Class OmtappningsHistorikF
         databas.Text = "Databasnamn:" + databasnamn
         Gnamn.Text = Firmanamn
 
-        ' Takes the first five characters of today, the year and its separator, so the range
-        ' starts on the first of January.
+        ' The range starts on the first of January.
         FromTB.Text = Microsoft.VisualBasic.Left(today, 5) + "01-01"
         TOMTB.Text = today
         EJKlaraRB.Checked = True
@@ -67,8 +62,6 @@ Public Class OmtappningsHistorikF
             .CommandText = sqlStr1
             .CommandType = CommandType.Text
             .Parameters.Clear()
-            ' ODBC parameters bind by position, not by name, so these two must stay in the order
-            ' of the ? markers.
             .Parameters.AddWithValue("regdatumFrom", FromTB.Text)
             .Parameters.AddWithValue("regdatumTom", TOMTB.Text)
         End With

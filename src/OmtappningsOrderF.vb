@@ -45,9 +45,6 @@ Public Class OmtappningsOrderF
         If reader.HasRows = True Then
             Do While reader.Read
 
-                ' Only recipes with status Aktiv are listed. DISTINCT collapses the per-step rows
-                ' of a recipe, but a recipe whose rows differ in name or status appears once for
-                ' each combination.
                 If nullhantering(reader("Status"), "S") = "Aktiv" Then
                     kod = nullhantering(reader("receptnr"), "S")
                     ReceptkodCB.Items.Add(kod)
@@ -63,12 +60,8 @@ Public Class OmtappningsOrderF
         Dim topsp As Integer
         topsp = 8
         Dim ps, pe As Point
-        ' This local ll shadows the form field of the same name, so the frame drawing never
-        ' changes the field.
         Dim ll As Integer
         Dim p1 As Integer
-        ' Image.FromFile throws when the file is missing under sokvag, and the page is then not
-        ' drawn.
         Dim myImage As Image = Image.FromFile(sokvag & "NMlogo.jpg")
         e.Graphics.DrawImage(myImage, 40, 40)
         myImage.Dispose()
@@ -77,9 +70,6 @@ Public Class OmtappningsOrderF
         Dim lengthy As Integer = 150
         Dim lengthx As Integer = 740
 
-        ' Each frame is drawn as four lines: top, bottom, left and right. It starts at (ll, p1)
-        ' and measures lengthx wide and lengthy high. The following blocks repeat this with new
-        ' values; for example, 230..640 by 124..180 frames the title.
         ps = New Point(ll, p1)
         pe = New Point(ll + lengthx, p1)
         e.Graphics.DrawLine(blackPen, ps, pe)
@@ -198,8 +188,7 @@ Public Class OmtappningsOrderF
         e.Graphics.DrawString("Antal: " & AntalTB.Text & " stycken ", LargeFontB, BlackFont, 40, 340)
         e.Graphics.DrawString("Utskriven och", OrdFontB, BlackFont, 520, 350)
         e.Graphics.DrawString("granskad av: __________", OrdFontB, BlackFont, 520, 370)
-        ' An empty or non-numeric weight prints as 0. The format prints one to three decimals
-        ' with the current culture's separator: 3 prints as 3.0 and 1.23456 as 1.235.
+        ' An empty or non-numeric weight prints as 0.
         e.Graphics.DrawString("Vikt: " & Format(nullhantering(ViktTB.Text, "T"), "###0.0##") & " kg  +/-" & ToleransTB.Text & " gram", LargeFontB, BlackFont, 40, 400)
         e.Graphics.DrawString("Omtappas av: __________", OrdFontB, BlackFont, 520, 460)
 
@@ -297,8 +286,6 @@ Public Class OmtappningsOrderF
 
         e.Graphics.DrawString("SLUTKONTROLL:", LargeFontB, BlackFont, 400, 1080)
 
-        ' Everything is drawn on one page. Positions are in hundredths of an inch and ignore
-        ' MarginBounds, so the last line at 1080 is about 10.8 inches down.
         e.HasMorePages = False
     End Sub
 
@@ -308,7 +295,7 @@ Public Class OmtappningsOrderF
 
         Dim MyButtons As MessageBoxButtons = MessageBoxButtons.OKCancel
         Dim Result As DialogResult
-        ' Printing requires a packaging entry. Both OK and Cancel just return.
+        ' Printing requires a packaging entry.
         If Len(EMBTB.Text) < 1 Then
             Result = MessageBox.Show(sMessage, sCaption, MyButtons)
             Exit Sub
@@ -332,8 +319,7 @@ Public Class OmtappningsOrderF
         ' Only OK saves the order and books stock. Cancel leaves the form filled in.
         Result = MessageBox.Show(sMessage, sCaption, MyButtons)
         If Result = DialogResult.OK Then
-            ' From here on, a statement that throws is skipped and the next one runs. A failed
-            ' save is told and stops here, before the stock booking and the clearing done by nolla.
+            ' A failed save is told, and the handler stops before the stock booking and the clearing.
             On Error Resume Next
             ' For Mono, which raises no Activated when a dialog closes: the boxes are copied as then.
             If undermono Then OmtappningsOrderF_Activated(Me, EventArgs.Empty)
@@ -348,12 +334,9 @@ Public Class OmtappningsOrderF
                 ' A product number of three characters or fewer counts as no packaging found, and
                 ' nothing is booked.
                 If Len(pprodnr) > 3 Then
-                    ' Stock goes out as a negative quantity: Antal 12 is logged as -12. The
-                    ' transaction ID is "S_Omtapp" followed by the order ID.
+                    ' Stock goes out as a negative quantity, under "S_Omtapp" and the order ID.
                     TillLagerLogg(pprodnr, "S_Omtapp" & NastaOmtappningsIDl.Text, (CDbl(AntalTB.Text) * -1), today)
-                    ' The label article is "LX-" followed by Labeltb. With an empty Labeltb this
-                    ' is "LX-", which is three characters and passes the length check in
-                    ' TillLagerLogg.
+                    ' The label article is "LX-" followed by Labeltb.
                     pprodnr = "LX-" & Labeltb.Text
                     TillLagerLogg(pprodnr, "S_Omtapp" & NastaOmtappningsIDl.Text, (CDbl(AntalTB.Text) * -1), today)
 
@@ -390,16 +373,12 @@ Public Class OmtappningsOrderF
 
     Private Sub ReceptkodCB_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReceptkodCB.SelectedIndexChanged
         Dim xtra As String = ""
-        ' Xtra items are listed as the code plus two spaces and "Xtra", so the marker starts at
-        ' position 4 or later. An empty code puts it at position 3, and that item is handled as a
-        ' recipe.
+        ' Xtra items are listed as the code plus two spaces and "Xtra".
         If InStr(ReceptkodCB.Text, "Xtra") > 3 Then
             xtra = "Xtra"
         End If
         Rreceptnr = ReceptkodCB.Text
         If xtra = "Xtra" Then
-            ' Takes the characters before the marker minus one. For "AB  Xtra" the marker is at 5,
-            ' so 3 characters are kept: "AB " with one of the two spaces.
             Rreceptnr = Microsoft.VisualBasic.Left(Rreceptnr, (InStr(Rreceptnr, "Xtra") - 2))
         End If
         ' getrecept rewrites ReceptkodCB.Text and pprodnr for every row it reads, so the lines
@@ -410,14 +389,10 @@ Public Class OmtappningsOrderF
         ProdForslagCB.Text = Rreceptnr
         hamptaprodnrforslag()
         If xtra = "Xtra" Then
-            ' getextrakodprodnr clears SynonymTB, which can fire SynonymTB_TextChanged before this
-            ' assignment happens. pprodnr is set here only after the call returns.
             pprodnr = getextrakodprodnr(Rreceptnr)
             hamptaprodukt("LikaNr")
             ReceptkodCB.Text = Rreceptnr
             Synnamnl.Text = pprodnamn
-            ' hamptaprodukt reads pprodnr, so each call must follow its own pprodnr assignment.
-            ' The first call fills Synnamnl and the second fills ReceptnamnTB.
             pprodnr = Rreceptnr
             hamptaprodukt("LikaNr")
             ReceptnamnTB.Text = pprodnamn
@@ -428,7 +403,7 @@ Public Class OmtappningsOrderF
         End If
         ViktTB.Text = pprisfaktor
         ViktTB.Refresh()
-        ' The tolerance is five times the weight factor with the fraction dropped: 10 gives 50.
+        ' The tolerance is five times the weight factor, the fraction dropped.
         ToleransTB.Text = Int(pprisfaktor * 0.05 * 100)
         ToleransTB.Refresh()
         ' Keep this call last. When it changes SynonymTB, SynonymTB_TextChanged fires and
@@ -455,8 +430,6 @@ Public Class OmtappningsOrderF
         Dim reader As Odbc.OdbcDataReader = com.ExecuteReader(CommandBehavior.CloseConnection)
         Dim r As Integer
         r = 1
-        ' The result is "Yes" whether or not any row is found. The fields keep the values of the
-        ' last row in ordning order.
         getrecept = "Yes"
 
         Do While reader.Read
@@ -468,8 +441,6 @@ Public Class OmtappningsOrderF
             hamptaprodukt("LikaNr")
             Rprodnamn = pprodnamn
 
-            ' Product fields and stock balance are looked up once per row; only the last row's
-            ' values remain.
             pantal = getproduktsaldo(Rprodnr)
             Rvikt = nullhantering(reader("Vikt"), "T")
             Rstvikt1 = nullhantering(reader("stvikt1"), "T")
@@ -483,8 +454,7 @@ Public Class OmtappningsOrderF
             r = r + 1
         Loop
         con.Close()
-        ' The r counter starts at 1, so rr ends up as the row count minus one: 3 rows give 2 and
-        ' no rows give -1.
+        ' rr is the row count minus one.
         rr = r - 2
     End Function
     Private Sub FrEmballageCB_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles FrEmballageCB.GotFocus
@@ -665,9 +635,7 @@ Public Class OmtappningsOrderF
             Dim valstr As String = ""
             Dim com2 As Odbc.OdbcCommand = New Odbc.OdbcCommand()
             com2.Connection = con
-            ' ODBC parameters are positional. Each AddWithValue below must be added in the same order
-            ' as its ? in valstr. The literal values for Status, Specialvikt and Ejstandardetikett
-            ' take no parameter slot.
+            ' Status, Specialvikt and Ejstandardetikett are literals and take no parameter.
             querystr = "INSERT INTO OmtappningsOrder "
 
             fieldstr = fieldstr & "OmtappningsID,"
@@ -813,15 +781,13 @@ Public Class OmtappningsOrderF
         SynonymTB.Text = ""
 
         If reader.HasRows() AndAlso reader.Read() Then
-            ' Returns the Xtrakodnamn column, or an empty string when the code has no row.
             getextrakodprodnr = nullhantering(reader("Xtrakodnamn"), "S")
         End If
         con.Close()
 
     End Function
     ''' <summary>
-    ''' The quantity is logged as given, so callers pass a negative number for stock going out. The
-    ''' result is always "Ja", and no row is written when Artiknr is one character or shorter.
+    ''' The quantity is logged as given, so callers pass a negative number for stock going out.
     ''' </summary>
     Function TillLagerLogg(ByVal Artiknr As String, ByVal TransID As String, ByVal Antal As Double, ByVal Datu As String) As Object
         TillLagerLogg = "Ja"

@@ -1,10 +1,6 @@
 Partial Public Class RecepthanteringF
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' This handler does not test Checked, so it also runs when another mode is chosen. The grid is
-    ''' rebuilt by Nolla in either case.
-    ''' </summary>
     Private Sub ReceptRegRB_CheckedChanged(sender As Object, e As EventArgs) Handles ReceptRegRB.CheckedChanged
         Recept100B.Visible = True
         Hamptainnerecept()
@@ -113,7 +109,6 @@ Partial Public Class RecepthanteringF
             On Error GoTo 0
             Throw fel
         End If
-        ' rad is 1-based, while grid indexes are rad - 1.
         rad = 1
 
         Do While MyOdbcDataReader.Read()
@@ -177,8 +172,7 @@ Partial Public Class RecepthanteringF
 
         Loop
 
-        ' rad ends one past the last row written, so rr is the index of the last filled row. For
-        ' example, three rows read gives rad = 4 and rr = 2. An empty result gives rr = -1.
+        ' rr is the index of the last filled row, -1 when none.
         rr = rad - 2
         rmaxl.Text = rr
         DataGridView1.CurrentCell = DataGridView1.Item(1, 0)
@@ -197,7 +191,7 @@ Partial Public Class RecepthanteringF
 
     ''' <summary>
     ''' Totals grid indexes 0 to 18: column 4 for the recipe weight and column 5 plus the extra
-    ''' amount for the batch weight. Values show with three decimals, for example 12.5 as "12.500".
+    ''' amount for the batch weight.
     ''' </summary>
     Private Sub SummeringRecept()
         Dim Summavikt As Double
@@ -341,7 +335,6 @@ Partial Public Class RecepthanteringF
 
                 Dim MyOdbcCommand1 As Odbc.OdbcCommand = New Odbc.OdbcCommand(strsql, MyOdbcConnection)
                 For Each parametervarde As Object In parametervarden
-                    ' Nothing values are sent as an empty string.
                     MyOdbcCommand1.Parameters.AddWithValue("?", If(parametervarde, ""))
                 Next
                 MyOdbcCommand1.ExecuteNonQuery()
@@ -360,9 +353,8 @@ Partial Public Class RecepthanteringF
 
     ''' <summary>
     ''' Scales the recipe weights in column 4 into batch weights in column 5. The factor is (wanted
-    ''' batch weight - extra amount) / recipe total. For example, a total of 50, a wanted weight of
-    ''' 210 and an extra of 10 give a factor of 4, so a 5 kg row becomes 20. The extra is added back
-    ''' onto the total by SummeringRecept.
+    ''' batch weight - extra amount) / recipe total. The extra is added back onto the total by
+    ''' SummeringRecept.
     ''' </summary>
     Private Sub OmrakningFromRecept()
         Dim totalsatsvikt As Double
@@ -375,7 +367,6 @@ Partial Public Class RecepthanteringF
         extraomr = 0
         totalsatsvikt = nullhantering(SatsViktTB.Text, "T")
         extraomr = nullhantering(ExtraMangdTB.Text, "T")
-        ' A zero or negative extra amount is not subtracted.
         If extraomr > 0 Then
             totalsatsvikt = totalsatsvikt - extraomr
         End If
@@ -385,7 +376,6 @@ Partial Public Class RecepthanteringF
         ' An empty or zero recipe total gives no factor, and the rows are left as they are.
         Do Until i = 19 Or totreceptvikt = 0
 
-            ' Rows whose scaled weight is zero keep their current column 5 value.
             If DataGridView1.Rows(i).Cells(4).Value * (totalsatsvikt / totreceptvikt) <> 0 Then
                 DataGridView1.Rows(i).Cells(5).Value = DataGridView1.Rows(i).Cells(4).Value * (totalsatsvikt / totreceptvikt)
             End If
@@ -412,8 +402,6 @@ Partial Public Class RecepthanteringF
     End Sub
 
     Private Sub DataGridView1_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellEnter
-        ' rr keeps the highest row index reached. It is shown with the current row and column for
-        ' the user.
         r = DataGridView1.CurrentRow.Index
         c = DataGridView1.CurrentCell.ColumnIndex
         If r > rr Then
@@ -463,9 +451,8 @@ Partial Public Class RecepthanteringF
     End Sub
     ''' <summary>
     ''' Scales the whole batch from one row. The factor is the wanted weight typed in column 6
-    ''' divided by that row's recipe weight. For example, a row of 4 with 10 typed gives 2.5, so a
-    ''' row of 8 becomes 20 in column 5. The typed column 6 value is cleared on every row that gets
-    ''' a weight.
+    ''' divided by that row's recipe weight. The typed column 6 value is cleared on every row that
+    ''' gets a weight.
     ''' </summary>
     Private Sub OmrakningSpecial()
         Dim totreceptvikt As Double
@@ -531,8 +518,7 @@ Partial Public Class RecepthanteringF
         SatsViktTB.Text = "0"
         SatsviktLL.Text = ""
 
-        ' Shows the next batch number. The "Kolla" argument is passed here so the number can be
-        ' displayed on a fresh form.
+        ' Shows the next batch number.
         NastasatsnrL.Text = getnummer("Kolla", "Nästa satsnr")
         Emb1CB.Items.Clear()
         Emb1CB.Text = "Välj förpackning"
@@ -608,8 +594,7 @@ Partial Public Class RecepthanteringF
 
 
     ''' <summary>
-    ''' Rewrites column 4 so the recipe totals 100 while keeping each row's share. For example, with
-    ''' a total of 250, a row of 50 becomes 20.
+    ''' Rewrites column 4 so the recipe totals 100 while keeping each row's share.
     ''' </summary>
     Private Sub OmrakningTill100()
         Dim totalsatsvikt As Double

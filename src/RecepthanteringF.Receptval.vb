@@ -43,7 +43,6 @@ Partial Class RecepthanteringF
         Dim cmd As New OdbcCommand(cmdStr, odbcConnection)
         cmd.Parameters.AddWithValue("@prodnr", ProdnrTB.Text)
         cmd.Parameters.AddWithValue("@receptnr", ingreceptnr)
-        ' CloseConnection makes closing the reader also close the connection.
         reader = cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
         ' Utskriftspositioner
@@ -72,7 +71,6 @@ Partial Class RecepthanteringF
         e.Graphics.DrawLine(blackPen, p1, p2)
         topMargin += 4
         y += 20
-        ' Every page's list starts at 110, so the 100 set at the page break is replaced here.
         topMargin = 110
 
         ' ********************************************
@@ -107,9 +105,6 @@ Partial Class RecepthanteringF
 #End Region
 #Region "Combobox"
 
-    ''' <summary>
-    ''' SendKeys sends the keys to whichever control has focus, so the Focus call has to come first.
-    ''' </summary>
     Private Sub ReceptkodCB_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReceptkodCB.Validated
         ' For Mono, which raises Validated again at later focus changes: once for each recipe chosen.
         If Not receptvald And undermono Then Exit Sub
@@ -190,8 +185,6 @@ Partial Class RecepthanteringF
         SatsViktTB.Text = SatsviktLL.Text
 
         If e.KeyCode = Keys.Enter Then
-            ' Package count = batch weight / package weight, e.g. 500 / 25 = 20. It is not
-            ' rounded, so 500 / 30 gives 16.67. The > 0 check prevents division by zero.
             If nullhantering(Embvikt1tb.Text, "T") > 0 And embalagraknare = 0 Then
                 EmbAntal1TB.Text = nullhantering(SatsViktTB.Text, "T") / nullhantering(Embvikt1tb.Text, "T")
             End If
@@ -230,10 +223,6 @@ Partial Class RecepthanteringF
 
     End Sub
 
-    ''' <summary>
-    ''' rmaxl shows the row counter rr. On Error Resume Next lets the row 1 selection fail without
-    ''' stopping when fewer than two rows remain.
-    ''' </summary>
     Private Sub DataGridView1_RowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs) Handles DataGridView1.RowsRemoved
         On Error Resume Next
         DataGridView1.Rows(1).Selected = True
@@ -248,8 +237,7 @@ Partial Class RecepthanteringF
 
     ''' <summary>
     ''' Returns "Brist" if any of rows 0 to 18 has column 8 below column 5, otherwise "OK".
-    ''' bristartikel collects column 1 of each such row, separated by three spaces. The grid must
-    ''' have at least 19 rows.
+    ''' bristartikel collects column 1 of each such row, separated by three spaces.
     ''' </summary>
     Function Kollamaterial()
         Kollamaterial = "OK"

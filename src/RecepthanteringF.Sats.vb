@@ -74,8 +74,6 @@ Partial Public Class RecepthanteringF
         p2 = New Point(780, toppos - 30)
         e.Graphics.DrawLine(blackPen, p1, p2)
 
-        ' The columns at x=105 and x=170 start at 150, below the header row, and stop at 780,
-        ' above the weight row.
         p1 = New Point(105, 150)
         p2 = New Point(105, toppos - 300)
         e.Graphics.DrawLine(blackPen, p1, p2)
@@ -88,15 +86,11 @@ Partial Public Class RecepthanteringF
         p2 = New Point(240, toppos - 240)
         e.Graphics.DrawLine(blackPen, p1, p2)
 
-        ' This divider covers only the top row (120 to 150) and separates the "Version:" text at
-        ' x=610.
         p1 = New Point(590, 120)
         p2 = New Point(590, 150)
         e.Graphics.DrawLine(blackPen, p1, p2)
 
 
-        ' The lines at 783 and 843 bracket the "Satsvikt" row printed at y=788, three pixels below
-        ' the column ends at 780 and 840.
         p1 = New Point(40, toppos - 300 + 3)
         p2 = New Point(780, toppos - 300 + 3)
         e.Graphics.DrawLine(blackPen, p1, p2)
@@ -105,13 +99,9 @@ Partial Public Class RecepthanteringF
         p2 = New Point(780, toppos - 240 + 3)
         e.Graphics.DrawLine(blackPen, p1, p2)
 
-        ' The first data line sits at y=186, 6 px below the grid line at 180. Each row then moves
-        ' down 30 px so the text stays in step with the horizontal lines drawn above.
         toppos = 186
         For rad As Integer = 0 To 18
-            ' Prints at most the first 19 grid rows, and the grid must have at least that many
-            ' rows. Rows with an empty product number are skipped without using up a printed line,
-            ' so the printed lines stay packed together.
+            ' Rows with an empty product number are skipped, so the printed lines stay packed together.
             Rprodnr = nullhantering(DataGridView1.Rows(rad).Cells(1).Value, "S")
             If Len(Rprodnr) <> 0 Then
                 Rprodnamn = DataGridView1.Rows(rad).Cells(2).Value
@@ -123,8 +113,6 @@ Partial Public Class RecepthanteringF
                 If utsktyp = "Recept" Then
                     e.Graphics.DrawString(MDlib.rightpad(Format(Rvikt, "###0.000")), SmallFontR, BlackFont, 160, toppos)
                 Else
-                    ' On batch sheets a zero batch weight leaves the weight cell blank instead of
-                    ' printing 0.000.
                     If Rstvikt1 <> 0 Then
                         e.Graphics.DrawString(MDlib.rightpad(Format(Rstvikt1, "###0.000")), SmallFontR, BlackFont, 160, toppos)
                     End If
@@ -138,7 +126,6 @@ Partial Public Class RecepthanteringF
                 toppos = toppos + 30
             End If
         Next
-        ' Everything fits on one page, so printing always stops here.
         e.HasMorePages = False
     End Sub
 
@@ -181,15 +168,11 @@ Partial Public Class RecepthanteringF
             Dim sqlquery As String
             Dim MyConnectionString As String
 
-            ' The ODBC placeholders are positional, so parameters must be added in the order the
-            ' question marks appear. Their names are not used for matching.
             MyConnectionString = "DSN=" & odbcsourcer & "; " & "Database=" & receptdatabas & " " & ";Uid=v2000;Pwd=" & odbclosen
             mysqlconn = New Odbc.OdbcConnection(MyConnectionString)
             mysqlconn.Open()
             sqlquery = "DELETE FROM Recept "
             sqlquery += " Where receptnr = ? "
-            ' Only rows of type 'Produktion' with this recipe number are deleted. Rows of other
-            ' recipe types with the same number remain.
             sqlquery += " And  Recepttyp = 'Produktion' "
             Dim command As Odbc.OdbcCommand
             command = New Odbc.OdbcCommand(sqlquery, mysqlconn)
@@ -216,9 +199,6 @@ Partial Public Class RecepthanteringF
         result = MessageBox.Show(message, caption, buttons)
         If result = DialogResult.OK Then
 
-            ' Every row from 0 to rr inclusive is logged before the batch rows are deleted. Each
-            ' log entry uses its own connection, so entries already written stay even if the
-            ' delete that follows fails.
             For rad As Integer = 0 To rr
 
                 Rprodnr = nullhantering(DataGridView1.Rows(rad).Cells(1).Value, "S")
@@ -233,8 +213,7 @@ Partial Public Class RecepthanteringF
                 Rstatus = DataGridView1.Rows(rad).Cells(6).Value
 
 
-                ' The transaction id is "Sats" followed by the batch number, for example batch
-                ' 1234 gives "Sats1234".
+                ' The transaction id is "Sats" followed by the batch number.
                 TillLagerLogg(Rprodnr, "Sats" & RKodTB.Text, Rvikt, today)
 
 
@@ -257,8 +236,6 @@ Partial Public Class RecepthanteringF
             mysqlconn.Close()
             Nolla()
 
-            ' If RKodTB held text, clearing it raises TextChanged, which runs Hamptainnerecept
-            ' again with an empty code.
             RKodTB.Text = ""
             SatsRB.Checked = True
         End If
@@ -406,8 +383,6 @@ Partial Public Class RecepthanteringF
         sqlquery += " order by datum desc, satsnr desc   "
         Dim command As Odbc.OdbcCommand = New Odbc.OdbcCommand(sqlquery, mysqlconn)
         Dim reader As Odbc.OdbcDataReader = command.ExecuteReader(CommandBehavior.CloseConnection)
-        ' The old items are cleared only when the query returns rows. On an empty result the
-        ' previous list stays, but the prompt text is still reset.
         If reader.HasRows Then
             ReceptkodCB.Items.Clear()
             ReceptkodCB.Text = "Välj satsnr"
@@ -433,8 +408,6 @@ Partial Public Class RecepthanteringF
         EMB1SumL.Text = nullhantering(EmbAntal1TB.Text, "T") * nullhantering(Embvikt1tb.Text, "T")
         EMBTotL.Text = nullhantering(EMB1SumL.Text, "T") + nullhantering(EMB2SumL.Text, "T")
         Call OmrakningFromRecept()
-        ' The batch weight box holds the value only while OmrakningFromRecept runs and is emptied
-        ' afterwards. The Enter and count handlers leave it filled.
         SatsViktTB.Text = ""
     End Sub
 
@@ -447,8 +420,7 @@ Partial Public Class RecepthanteringF
     End Sub
 
     ''' <summary>
-    ''' Writes one LagerLogg row and always returns "Ja", whether or not a row was written. This
-    ''' uses databasnamn, not the recipe database.
+    ''' Writes one LagerLogg row, in databasnamn, not the recipe database.
     ''' </summary>
     Function TillLagerLogg(ByVal Artiknr As String, ByVal TransID As String, ByVal Antal As Double, ByVal Datu As String)
         Dim resultat
@@ -479,8 +451,6 @@ Partial Public Class RecepthanteringF
         varden += "?"
         sqlquery += "(" & kolumner & ") VALUES (" & varden & ");"
 
-        ' Product numbers of length 0 or 1 are not logged, but the connection is still opened and
-        ' closed.
         If Len(Artiknr) > 1 Then
             Dim command As Odbc.OdbcCommand
             command = New Odbc.OdbcCommand(sqlquery, mysqlconn)
@@ -488,10 +458,7 @@ Partial Public Class RecepthanteringF
             command.Parameters.AddWithValue("MyTimeStamp", gettimestamp() & "")
             command.Parameters.AddWithValue("Datum", Datu & "")
             command.Parameters.AddWithValue("Id", TransID & "")
-            ' The AddWithValue order must match the column list built above: clientid,
-            ' MyTimeStamp, Datum, Id, Prodnr, Antal.
             command.Parameters.AddWithValue("Prodnr", Artiknr & "")
-            ' Antal is bound as text after passing through kommatillpunkt, not as a number.
             command.Parameters.AddWithValue("Antal", kommatillpunkt(Antal) & "")
             command.ExecuteNonQuery()
         End If
@@ -499,10 +466,6 @@ Partial Public Class RecepthanteringF
         Return resultat
     End Function
 
-    ''' <summary>
-    ''' Clears forpack(1) to forpack(10), so forpack must already hold at least 11 elements; index 0
-    ''' is left as it is.
-    ''' </summary>
     Sub Hamtafargkod()
         Dim mysqlconn As Odbc.OdbcConnection
         Dim sqlquery, fk, rn As String
@@ -521,13 +484,10 @@ Partial Public Class RecepthanteringF
         Dim reader As Odbc.OdbcDataReader = command.ExecuteReader(CommandBehavior.CloseConnection)
         ll = 1
         If reader.HasRows Then
-            ' The combo is not cleared first, so each call appends every entry again.
             Do While reader.Read()
                 fk = nullhantering(reader("fargkod"), "S")
                 rn = nullhantering(reader("receptnr"), "S")
 
-                ' Only colour codes longer than two characters are listed. ll ends as the number
-                ' added plus one.
                 If Len(fk) > 2 Then
                     FargkodCB.Items.Add(fk & " - " & rn)
                     ll = ll + 1
@@ -538,8 +498,7 @@ Partial Public Class RecepthanteringF
     End Sub
 
     ''' <summary>
-    ''' Returns the remark text for a recipe, or "" when there is none. If several rows match, the
-    ''' last one read wins.
+    ''' Returns the remark text for a recipe, or "" when there is none.
     ''' </summary>
     Function Hamtaanmarkning(ByVal rn As String)
         Dim resultat
@@ -586,9 +545,7 @@ Partial Public Class RecepthanteringF
     End Sub
 
     ''' <summary>
-    ''' Replaces a recipe's remark by deleting all its rows and inserting one new row, which keeps
-    ''' at most one remark per recipe. Both steps run on one connection without a transaction.
-    ''' Always returns "YES".
+    ''' Replaces a recipe's remark: its rows are deleted and one new row is inserted.
     ''' </summary>
     Function Sparanmarkning(ByVal rnr)
 

@@ -7,11 +7,7 @@ Partial Public Class RecepthanteringF
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        ' The Finally makes sure the base form is disposed even if releasing the component
-        ' container throws.
         Try
-            ' When disposing is False the call comes from the finalizer, so other managed objects
-            ' are left alone.
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
@@ -121,10 +117,6 @@ Partial Public Class RecepthanteringF
     Dim newpage As Integer
     Dim pagenr As Integer
     Dim embalagraknare As Integer = 0
-    ''' <summary>
-    ''' These ODBC objects are single instances created with the form and shared by everything that
-    ''' uses them.
-    ''' </summary>
     Dim objConn As New OdbcConnection
     Dim aktivsparr As String
     Dim objCmd As New System.Data.Odbc.OdbcCommand
@@ -133,22 +125,9 @@ Partial Public Class RecepthanteringF
     Dim r As Integer
     Dim c As Integer
     Dim bristartikel As String
-    ''' <summary>
-    ''' Instance field initializers run in declaration order, so dtAdapter must be declared above
-    ''' this line. Otherwise the builder would be bound to Nothing. The builder derives insert,
-    ''' update and delete commands for dtAdapter from its select command.
-    ''' </summary>
     Dim builder As New System.Data.Odbc.OdbcCommandBuilder(dtAdapter)
-    ''' <summary>
-    ''' Unlike the other string fields this starts as "" rather than Nothing. In VB an = comparison
-    ''' with "" treats both the same, but calling a member such as Length on Nothing throws.
-    ''' </summary>
     Dim utsktyp As String = ""
     Dim ll As Integer
-    ''' <summary>
-    ''' In VB a bound of 50 gives 51 slots, indexes 0 to 50. Index 51 throws
-    ''' IndexOutOfRangeException.
-    ''' </summary>
     Dim forpack(50) As String
     Dim embvikt(50) As Double
     Dim embtolerans(50) As String
@@ -160,10 +139,6 @@ Partial Public Class RecepthanteringF
     Dim extratext1 As String
     Dim extratext2 As String
 
-    ''' <summary>
-    ''' Field initializers run before this body, so the ODBC objects already exist when
-    ''' InitializeComponent builds the controls.
-    ''' </summary>
     Public Sub New()
         InitializeComponent()
     End Sub

@@ -11,10 +11,6 @@ Public Class SkyddsinfoReg
     Private objCmd As New OdbcCommand
     Private dtAdapter As New OdbcDataAdapter
     Private ds As New DataSet
-    ''' <summary>
-    ''' The command builder derives INSERT, UPDATE and DELETE from the select command. The selected
-    ''' table needs a primary or unique key for it to work.
-    ''' </summary>
     Private builder As New OdbcCommandBuilder(dtAdapter)
 
     Private Sub SkyddsinfoReg_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -32,7 +28,6 @@ Public Class SkyddsinfoReg
         Gnamn.Text = Firmanamn
 
 
-        ' The column widths set below assume the table has at least three columns.
         DataGridView1.DataSource = CreateDataSet().Tables(0).DefaultView
         With DataGridView1.ColumnHeadersDefaultCellStyle
             .BackColor = Color.Gray
@@ -83,10 +78,6 @@ Public Class SkyddsinfoReg
 
     End Sub
 
-    ''' <summary>
-    ''' Update sends only the rows that were added, changed or deleted. AcceptChanges then marks
-    ''' them unchanged so they are not sent again.
-    ''' </summary>
     Private Sub Spara_Click(sender As System.Object, e As System.EventArgs) Handles Spara.Click
         monoradklar(DataGridView1)
 

@@ -12,10 +12,6 @@ Public Class SynonymF
     Dim r As Integer
     Dim c As Integer
 
-    ''' <summary>
-    ''' The builder creates the insert, update and delete commands that Update uses, based on the
-    ''' select in CreateDataSet.
-    ''' </summary>
     Dim builder As New OdbcCommandBuilder(dtAdapter)
 
     Private Sub SynonymF_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -31,7 +27,6 @@ Public Class SynonymF
         odbcsource.Text = "ODBCsource:" & odbcsourcer
         databas.Text = "Databasnamn:" & databasnamn
         Gnamn.Text = Firmanamn
-        ' The grid edits ds through this view, and Spara writes ds back to the database.
         DataGridView1.DataSource = Me.CreateDataSet().Tables(0).DefaultView
 
         With Me.DataGridView1.ColumnHeadersDefaultCellStyle
@@ -39,7 +34,6 @@ Public Class SynonymF
             .ForeColor = Color.White
             .Font = New Font(Me.DataGridView1.Font, FontStyle.Bold)
         End With
-        ' This needs at least two columns in Synonymreg, with the recipe code first.
         DataGridView1.Columns(0).Width = 220
         DataGridView1.Columns(1).Width = 220
         hamptainnerecept()
@@ -78,12 +72,9 @@ Public Class SynonymF
     Private Sub Spara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Spara.Click
         MDlib.monoradklar(DataGridView1)
         Dim changes As DataSet = ds.GetChanges()
-        ' GetChanges returns Nothing when nothing was added, edited or deleted.
         If Not (changes Is Nothing) Then
             dtAdapter.Update(ds.Tables(0))
         End If
-        ' This runs only if Update did not throw; it marks all rows unchanged so the next save
-        ' does not send them again.
         ds.AcceptChanges()
     End Sub
 
@@ -148,9 +139,7 @@ Public Class SynonymF
     Private Sub ReceptkodCB_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReceptkodCB.SelectedIndexChanged
         MDlib.monoradklar(DataGridView1)
         MDlib.Rreceptnr = ReceptkodCB.SelectedItem
-        ' InStr gives the 1-based position of " -", and Left keeps that many characters, so "1234
-        ' - Bröd - Aktiv" gives 5 and "1234 ", with the trailing space. Text without " -" gives 0
-        ' and an empty code.
+        ' The code is the text before " -", without blanks.
         MDlib.Rreceptnr = Microsoft.VisualBasic.Left(MDlib.Rreceptnr, InStr(MDlib.Rreceptnr, " -"))
         MDlib.Rreceptnr = MDlib.BLANKBORT(MDlib.Rreceptnr)
 
@@ -161,7 +150,6 @@ Public Class SynonymF
             Dim result As DialogResult
             ' Displays the MessageBox.
             result = MessageBox.Show(message, caption, buttons)
-            ' An OK-only box never returns 99, so a duplicate code always ends the handler here.
             If result <> 99 Then
                 Exit Sub
             End If
@@ -175,9 +163,7 @@ Public Class SynonymF
         Else
             DataGridView1.DataSource.AddNew()
         End If
-        ' RowCount includes the grid's empty new-row line, so r - 1 is the row just made by
-        ' AddNew. With 5 data rows, RowCount goes from 6 to 7, r is 6 and index 5 is the added
-        ' row.
+        ' RowCount includes the grid's empty new-row line, so r - 1 is the row just made.
         r = DataGridView1.RowCount - 1
         DataGridView1.Item(0, r - 1).Value = MDlib.Rreceptnr
         DataGridView1.CurrentCell = DataGridView1.Item(1, (r - 1))
@@ -189,7 +175,6 @@ Public Class SynonymF
         reckoll = "FinnsEj"
         Dim i As Integer
         For i = 0 To DataGridView1.RowCount - 1
-            ' This compares column 0 only, the recipe code.
             If DataGridView1.Rows(i).Cells(0).Value = rec Then
                 reckoll = "Finns"
             End If
@@ -225,7 +210,6 @@ Public Class SynonymF
         strSQL = strSQL & " order by ordning "
 
         kmd = New Odbc.OdbcCommand(strSQL, anslutning)
-        ' The ? is filled by position, and a Nothing code is sent as an empty string.
         kmd.Parameters.AddWithValue("receptnr", If(receptnr, ""))
 
         Dim myreader As Odbc.OdbcDataReader = kmd.ExecuteReader(CommandBehavior.CloseConnection)

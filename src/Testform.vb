@@ -12,16 +12,9 @@ Public Class Testform
         ' The copy count is reset because PrintDialog1 shares these PrinterSettings and may have
         ' left a higher count.
         PrintDocument1.PrinterSettings.Copies = 1
-        ' This prints to whichever printer is in PrinterSettings: the default one, or the last one
-        ' chosen in PrintDialog1.
         PrintDocument1.Print()
 
     End Sub
-    ''' <summary>
-    ''' Coordinates are in hundredths of an inch, the default unit for printer graphics, so x=200 is
-    ''' 2 inches in and each 50-unit step is half an inch. HasMorePages is never set, so exactly one
-    ''' page is printed.
-    ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         monosida(sender, e)
         Dim Penn As New SolidBrush(Drawing.Color.Black)
@@ -46,7 +39,6 @@ Public Class Testform
 
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        ' The preview raises PrintPage to render the page without printing.
         Dim skrivarstyrning As PrintController = PrintDocument1.PrintController
         PrintPreviewDialog1.Document = PrintDocument1
         PrintPreviewDialog1.ShowDialog()
@@ -56,8 +48,6 @@ Public Class Testform
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         PrintDialog1.Document = PrintDocument1
-        ' Printing happens only on OK. The chosen printer stays in PrintDocument1 for later direct
-        ' prints.
         If PrintDialog1.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             PrintDocument1.Print()
         End If

@@ -6,25 +6,17 @@ Public Class XtrakodregF
     Private objCmd As New System.Data.Odbc.OdbcCommand
     Private dtAdapter As New System.Data.Odbc.OdbcDataAdapter
     Private ds As New DataSet
-    ''' <summary>
-    ''' The builder reads SelectCommand only when Update runs, so it can be created before the
-    ''' select is set. It needs the query to return a key column.
-    ''' </summary>
     Private builder As New System.Data.Odbc.OdbcCommandBuilder(dtAdapter)
 
 
     Private Sub XtrakodregF_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' positionera till centrum av skärmen
         Dim workingRectangle As Rectangle = Screen.PrimaryScreen.WorkingArea
-        ' Dividing with / gives a Double that is rounded to the Integer Top. For example, 1040/2 -
-        ' 557/2 = 241.5 rounds to 242.
         Me.Top = (workingRectangle.Height / 2) - (Me.Height / 2)
         Me.Left = (workingRectangle.Width / 2) - (Me.Width / 2)
 
         Huvud.Text = Prognamn & " " & "-" & " " & "Xtrakodregister"
 
-        ' Columns are generated when the grid is bound, so widths can only be set after this line.
-        ' The query must return at least two columns.
         DataGridView1.DataSource = CreateDataSet.Tables(0).DefaultView
 
         'Improving the Column Header using styles
@@ -57,7 +49,6 @@ Public Class XtrakodregF
             .CommandType = System.Data.CommandType.Text
         End With
         dtAdapter.SelectCommand = objCmd
-        ' Fill opens a closed connection itself and closes it again.
         dtAdapter.Fill(ds)
         Return ds
     End Function
@@ -69,13 +60,10 @@ Public Class XtrakodregF
 
     Private Sub Spara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Spara.Click
         monoradklar(DataGridView1)
-        ' GetChanges is Nothing when no row changed, which skips the database round trip.
         If Not ds.GetChanges Is Nothing Then
             dtAdapter.Update(ds.Tables(0))
         End If
 
-        ' If Update throws, this line is not reached, so the pending changes remain for another
-        ' save.
         ds.AcceptChanges()
     End Sub
 
